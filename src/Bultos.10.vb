@@ -202,7 +202,7 @@ Partial Public Class Bultos
             cnx.cerrarConexion()
         End Try
     End Sub
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         If Not cnx.isOpen Then
             cnx.abrirConexion()
         End If
@@ -322,7 +322,7 @@ WHERE
             cnx.cerrarConexion()
         End Try
     End Sub
-    Private Sub Bultos_Closed(sender As Object, e As EventArgs)
+    Private Sub Bultos_Closed(sender As Object, e As EventArgs) Handles Me.Closed
         AddHandler Me.Closed, AddressOf formportes.FormPortes_Load
     End Sub
     Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs)

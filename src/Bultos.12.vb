@@ -28,7 +28,7 @@ Partial Public Class Bultos
         End Try
     End Sub
 
-    Private Sub Button8_Click(sender As Object, e As EventArgs)
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
 
             coste_transportistas()
 
@@ -248,7 +248,7 @@ Partial Public Class Bultos
     End Sub
 
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs) 'Sobre
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click 'Sobre
         TextBox4.Text = "235"
         TextBox5.Text = "175"
         TextBox6.Text = "10"
@@ -260,7 +260,7 @@ Partial Public Class Bultos
 
     End Sub
 
-    Private Sub Button10_Click(sender As Object, e As EventArgs) 'Palet
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click 'Palet
         TextBox4.Text = "1200"
         TextBox5.Text = "1000"
         TextBox6.Text = "800"
@@ -292,7 +292,7 @@ Partial Public Class Bultos
 
     End Sub
 
-    Private Sub Button11_Click(sender As Object, e As EventArgs) 'Paquete a Maritimo
+    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click 'Paquete a Maritimo
         TextBox4.Text = "5898"
         TextBox5.Text = "2393"
         TextBox6.Text = "2352"
@@ -305,7 +305,7 @@ Partial Public Class Bultos
 
     End Sub
 
-    Private Sub Button12_Click(sender As Object, e As EventArgs) 'Carga Camion
+    Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click 'Carga Camion
         Dim myInput As Integer
         myInput = Convert.ToInt32(Val(InputBox("Elige entre camión completo sin definir bultos (1) o bultos sueltos (0)", "Carga Camión", "")))
         Dim frm As New Form
@@ -339,7 +339,7 @@ Partial Public Class Bultos
 
     End Sub
 
-    Private Sub Button13_Click(sender As Object, e As EventArgs) 'Carga Camion 2
+    Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click 'Carga Camion 2
         Dim myInput As Integer
         myInput = Convert.ToInt32(Val(InputBox("Elige entre camión completo sin definir bultos (1) o bultos sueltos (0)", "Carga Camión", "")))
         Dim frm As New Form
@@ -373,7 +373,7 @@ Partial Public Class Bultos
 
     End Sub
 
-    Private Sub Button14_Click(sender As Object, e As EventArgs) 'Palet a Maritimo
+    Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click 'Palet a Maritimo
         TextBox4.Text = "12032"
         TextBox5.Text = "2698"
         TextBox6.Text = "2352"
@@ -386,7 +386,7 @@ Partial Public Class Bultos
 
     End Sub
 
-    Private Sub Button15_Click(sender As Object, e As EventArgs) 'Contenedor + Bultos
+    Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click 'Contenedor + Bultos
         TextBox4.Text = "5898"
         TextBox5.Text = "2393"
         TextBox6.Text = "2352"
@@ -413,7 +413,7 @@ Partial Public Class Bultos
 
     End Sub
 
-    Private Sub ButtonAñadir_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonAñadir_Click(sender As Object, e As EventArgs) Handles ButtonAñadir.Click
         OpenFileDialog1.ShowDialog()
 
         For Each FileName In OpenFileDialog1.FileNames
@@ -421,7 +421,7 @@ Partial Public Class Bultos
         Next
 
     End Sub
-    Private Sub ButtonQuitar_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonQuitar_Click(sender As Object, e As EventArgs) Handles ButtonQuitar.Click
         Dim Countitems As Integer
 
         'CountItems contains the total number of items present in the ListBox.
@@ -458,7 +458,7 @@ Partial Public Class Bultos
     End Sub
 
 
-    Private Sub ButtonSubir_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonSubir_Click(sender As Object, e As EventArgs) Handles ButtonSubir.Click
         Try
             If cnx.isOpen = False Then
                 cnx.abrirConexion()
@@ -481,14 +481,14 @@ Partial Public Class Bultos
 
                 'PARTE DE SUBIR LOS ARCHIVOS
                 Dim conn_SFTP As SftpClient
-                conn_SFTP = New SftpClient("203.0.113.10", 222, "sftp_user", "SFTP_PASSWORD")
+                conn_SFTP = New SftpClient(Configuration.ConfigurationManager.AppSettings("ServidorSFTP"), 222, "sftp_user", "SFTP_PASSWORD")
                 conn_SFTP.Connect()
 
                 conn_SFTP.ChangeDirectory("/var/www/html/portalSolvirel/uploads/portes/")
 
                 Dim strm As FileStream = New FileStream(filename, FileMode.Open)
                 conn_SFTP.BufferSize = 4 * 1024 ' bypass Payload error large files
-                conn_SFTP.UploadFile(strm, id_upload & "." & extension, Nothing)
+                conn_SFTP.UploadFile(strm, id_upload & "." & extension, CType(Nothing, Action(Of ULong)))
                 strm.Close()
                 conn_SFTP.Disconnect()
                 Dim insert_proyectos_uploads As String = "INSERT INTO prts_uploads_portes (id_upload, id_propio) VALUES (" & id_upload & ", " & id_propio & ")"
@@ -505,7 +505,7 @@ Partial Public Class Bultos
 
         End Try
     End Sub
-    Private Sub TextBox9_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox9_TextChanged(sender As Object, e As EventArgs) Handles TextBox9.TextChanged
         TextBox25.Text = TextBox9.Text
     End Sub
 End Class

@@ -13,7 +13,7 @@ Partial Public Class Bultos
         Return MySqlHelper.EscapeString(valor)
     End Function
 
-    Private Sub Button16_Click(sender As Object, e As EventArgs)
+    Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
 
         Dim origen As Integer = ComboBox1.SelectedValue
         Dim destino As Integer = ComboBox2.SelectedValue
@@ -116,7 +116,7 @@ Partial Public Class Bultos
     ''' The four surcharge boxes show 7.16 with two decimals on Saturdays. On other days they are
     ''' set to 0 and the day label is cleared.
     ''' </summary>
-    Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
         Dim day As DayOfWeek = DateTimePicker1.Value.DayOfWeek
         Dim metro As Double = 7.16
         If day = DayOfWeek.Saturday Then

@@ -8,7 +8,7 @@ Partial Public Class Bultos
     ''' shipment given by idportebl, revisionbl and rutabl: classification, transport type,
     ''' state-based buttons, packages, count and contact.
     ''' </summary>
-    Private Sub Bultos_Load(sender As Object, e As EventArgs)
+    Private Sub Bultos_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         '-----------------------------------------------------------------------------------------------------------
         cargaPersonaDestino()

@@ -296,7 +296,7 @@ WHERE de.id_direccionDelegacion= @id"
     End Sub
 
 
-    Private Sub RadioButton15_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RadioButton15_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton15.CheckedChanged
         If RadioButton15.Checked = True Then
             TextBox31.Enabled = True
             TextBox30.Enabled = True
@@ -332,7 +332,7 @@ WHERE de.id_direccionDelegacion= @id"
         End If
     End Sub
 
-    Private Sub RadioButton14_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RadioButton14_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton14.CheckedChanged
         If RadioButton14.Checked = True Then
             TextBox31.Enabled = True
             TextBox30.Enabled = True
@@ -366,7 +366,7 @@ WHERE de.id_direccionDelegacion= @id"
         End If
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
         ' Unchecking raises CheckedChanged, but both handlers act only when Checked is True, so
         ' the fields are not re-enabled here.
         RadioButton14.Checked = False
@@ -409,7 +409,7 @@ WHERE de.id_direccionDelegacion= @id"
 
     End Sub
 
-    Private Sub TextBox8_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub TextBox8_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox8.LostFocus
         ' All four fields must hold text before prices are recalculated. The two options are
         ' enabled only above 40 in TextBox8.
         If TextBox4.Text <> "" And TextBox5.Text <> "" And TextBox6.Text <> "" And TextBox8.Text <> "" Then
@@ -429,7 +429,7 @@ WHERE de.id_direccionDelegacion= @id"
         End If
 
     End Sub
-    Private Sub CheckBox3_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckBox3_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Checked Then
             tiponopaletizado = "A"
             ' Unchecking the other box raises its CheckedChanged, so NopaletizadoSEUR runs twice
@@ -439,7 +439,7 @@ WHERE de.id_direccionDelegacion= @id"
         NopaletizadoSEUR()
 
     End Sub
-    Private Sub CheckBox4_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckBox4_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox4.CheckedChanged
         If CheckBox4.Checked Then
             tiponopaletizado = "B"
             CheckBox3.Checked = False
@@ -532,7 +532,7 @@ WHERE de.id_direccionDelegacion= @id"
         End Try
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
         CrearGroupBox()
     End Sub
 

@@ -308,7 +308,7 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
     Private Sub ComboBox2_Validated(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim rowIndexList = New ArrayList
 
 
@@ -393,7 +393,7 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
 
 
 
-    Private Sub RadioButtonPaqueteBultos_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButtonPaqueteBultos_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonPaqueteBultos.CheckedChanged
         If RadioButtonPaqueteBultos.Checked = True Then
             GroupBox8.Enabled = True
         Else
@@ -402,7 +402,7 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
 
     End Sub
 
-    Private Sub DataGridView1_Click(sender As Object, e As EventArgs)
+    Private Sub DataGridView1_Click(sender As Object, e As EventArgs) Handles DataGridView1.Click
         ' Only runs while the label reads "Agencia".
         If Label46.Text = "Agencia" Then
 
@@ -601,7 +601,7 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
     ''' Leaving the grid refreshes the shipment-wide totals in every cost box, then the percentages
     ''' and the chosen-option difference.
     ''' </summary>
-    Private Sub DataGridView1_LostFocus(sender As Object, e As EventArgs)
+    Private Sub DataGridView1_LostFocus(sender As Object, e As EventArgs) Handles DataGridView1.LostFocus
         'traemos los costes posiciones al groupbox
         recuperar_coste_porte(GroupBox3)
         recuperar_coste_porte(GroupBox14)

@@ -45,7 +45,7 @@ Partial Public Class Bultos
         End Try
     End Sub
 
-    Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs) Handles TextBox4.TextChanged
 
         ' When bulto_espera is 1, the state lookup is skipped entirely.
         If bulto_espera = 1 Then
@@ -80,7 +80,7 @@ WHERE
 
     End Sub
 
-    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs) Handles TextBox5.TextChanged
 
         If bulto_espera = 1 Then
             'no hacer nada
@@ -111,7 +111,7 @@ WHERE
 
     End Sub
 
-    Private Sub TextBox6_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox6_TextChanged(sender As Object, e As EventArgs) Handles TextBox6.TextChanged
 
         If bulto_espera = 1 Then
             'no hacer nada
@@ -141,7 +141,7 @@ WHERE
 
     End Sub
 
-    Private Sub TextBox8_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox8_TextChanged(sender As Object, e As EventArgs) Handles TextBox8.TextChanged
         If bulto_espera = 1 Then
             'no hacer nada
         Else
