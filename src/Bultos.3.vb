@@ -204,7 +204,7 @@ WHERE ze.provincia= '" & MySqlHelper.EscapeString(If(provincia, "")) & "' AND ze
             Dim largo3000 As Double = 15
             ' Unlike preciobaseMRW, there is no 100 minimum here. Only the over-300 check uses
             ' this value, so the result is the same.
-            Dim dimension As Integer = ((Int(Val(TextBox1.Text) / 500)) + 1) * 50
+            Dim dimension As Integer = ((Int(Double.Parse(TextBox1.Text) / 500)) + 1) * 50
             ' Over band 300, every surcharge stays at the 0 set above.
             If dimension > 300 Then
             Else
