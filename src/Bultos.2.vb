@@ -75,11 +75,16 @@ Partial Public Class Bultos
 
             'Creo un nuevo objeto BindingSource
             Dim bindingSource1 As New BindingSource()
+            ' cargar_origen and cargar_destino wrote the route's names before the lists were bound,
+            ' and binding selects the first row, so the names are put back after binding.
+            Dim origen_ruta As String = ComboBox1.Text
+            Dim destino_ruta As String = ComboBox2.Text
 
             bindingSource1.DataSource = tabla1
             ComboBox1.DataSource = bindingSource1
             ComboBox1.DisplayMember = "nombre_direccion"
             ComboBox1.ValueMember = "id_direccionDelegacion"
+            ComboBox1.Text = origen_ruta
 
             'Creo un nuevo objeto BindingSource
             Dim bindingSource2 As New BindingSource()
@@ -88,6 +93,7 @@ Partial Public Class Bultos
             ComboBox2.DataSource = bindingSource2
             ComboBox2.DisplayMember = "nombre_direccion"
             ComboBox2.ValueMember = "id_direccionDelegacion"
+            ComboBox2.Text = destino_ruta
 
 
             'Creo un nuevo objeto BindingSource

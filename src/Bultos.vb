@@ -655,6 +655,7 @@ Partial Public Class Bultos
         'RadioButtonCajaBultos
         '
         Me.RadioButtonCajaBultos.AutoSize = True
+        Me.RadioButtonCajaBultos.Checked = True
         Me.RadioButtonCajaBultos.Location = New System.Drawing.Point(80, 19)
         Me.RadioButtonCajaBultos.Name = "RadioButtonCajaBultos"
         Me.RadioButtonCajaBultos.Size = New System.Drawing.Size(44, 17)
@@ -992,7 +993,7 @@ Partial Public Class Bultos
         Me.RadioButton1.Size = New System.Drawing.Size(36, 17)
         Me.RadioButton1.TabIndex = 0
         Me.RadioButton1.TabStop = True
-        Me.RadioButton1.Text = "20'"
+        Me.RadioButton1.Text = "20 pies"
         Me.RadioButton1.UseVisualStyleBackColor = True
         '
         'RadioButton2
@@ -1003,7 +1004,7 @@ Partial Public Class Bultos
         Me.RadioButton2.Size = New System.Drawing.Size(36, 17)
         Me.RadioButton2.TabIndex = 1
         Me.RadioButton2.TabStop = True
-        Me.RadioButton2.Text = "40'"
+        Me.RadioButton2.Text = "40 pies"
         Me.RadioButton2.UseVisualStyleBackColor = True
         '
         'RadioButton7
@@ -1014,7 +1015,7 @@ Partial Public Class Bultos
         Me.RadioButton7.Size = New System.Drawing.Size(56, 17)
         Me.RadioButton7.TabIndex = 2
         Me.RadioButton7.TabStop = True
-        Me.RadioButton7.Text = "40' HC"
+        Me.RadioButton7.Text = "40 pies HC"
         Me.RadioButton7.UseVisualStyleBackColor = True
         '
         'RadioButton8
