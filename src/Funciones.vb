@@ -43,6 +43,7 @@ Public Class Funciones
             mensaje.Subject = asunto
             mensaje.IsBodyHtml = True
             mensaje.Body = html
+            mensaje.BodyEncoding = New Text.UTF8Encoding(False)
             If adjuntos IsNot Nothing AndAlso adjuntos.Count > 0 Then
                 Using sftp As New Renci.SshNet.SftpClient(Configuration.ConfigurationManager.AppSettings("ServidorSFTP"), 222, "sftp_user", "SFTP_PASSWORD")
                     sftp.Connect()

@@ -101,6 +101,7 @@ Public Module Apoyo
     Private Sub AtenderDialogos(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form).ToArray()
             If Not f.Modal OrElse Not f.Visible Then Continue For
+            If f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing AndAlso Not f.Controls.OfType(Of Button).Any(Function(b) b.Text = "OK") Then Continue For
             Dim respuesta = If(respuestas.Count > 0, respuestas.Dequeue(), "OK")
             Dim texto = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If texto IsNot Nothing Then
@@ -128,6 +129,7 @@ Public Module Apoyo
         ventana._auth_id = empleado
         ventana.Show()
         Application.DoEvents()
+        Assert.False(ventana.IsDisposed, "Bultos_Load falló")
         Return ventana
     End Function
 
@@ -140,6 +142,7 @@ Public Module Apoyo
         ventana._auth_id = empleado
         ventana.Show()
         Application.DoEvents()
+        Assert.False(ventana.IsDisposed, "Bultos_Load falló")
         Return ventana
     End Function
 End Module
