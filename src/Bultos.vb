@@ -2836,7 +2836,7 @@ Partial Public Class Bultos
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScroll = True
-        Me.ClientSize = New System.Drawing.Size(1350, 900)
+        Me.ClientSize = New System.Drawing.Size(1350, 994)
         Me.Controls.Add(Me.Label26)
         Me.Controls.Add(Me.TextBox45)
         Me.Controls.Add(Me.Label28)
