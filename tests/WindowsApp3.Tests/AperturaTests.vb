@@ -4,17 +4,6 @@
 ''' </summary>
 Public Class AperturaTests
 
-    ''' <summary>
-    ''' Un bulto del porte 10, revisión 0, de Madrid (1) a Coruña (2), con todas las columnas que
-    ''' lee extraer_bultos.
-    ''' </summary>
-    Private Shared Sub Bulto(orden As Integer, largo As Integer)
-        Insertar("prts_bultos", "id_porte_cabecera", Porte, "revision_porte", 0, "id_ruta", Ruta, "origen", 1, "destino", 2,
-                 "largo", largo, "alto", 500, "ancho", 400, "peso", 30, "tipo_bulto", "Caja", "apilable", "Sí", "fragil", "No",
-                 "documentacion", "No", "medios_carga", "", "medios_descarga", "", "aereo_maritimo", "No", "paletizado", "No",
-                 "tipo_contenedor", "", "orden_bulto", orden, "clasificacion", "Materiales", "PersonaDestino", "8")
-    End Sub
-
     Private Shared Function Textos(c As ComboBox) As String()
         Return c.Items.Cast(Of Object).Select(Function(i) c.GetItemText(i)).ToArray()
     End Function
@@ -31,8 +20,8 @@ Public Class AperturaTests
         PorteCon("Agencia", 1, "1")
         Valor("UPDATE prts_cabecera_portes SET id_asunto = 2")
         Insertar("asuntos", "id_asunto", 4, "asunto", "Obra Acabada", "estado_asunto_libro", "Terminado")
-        Bulto(1, 1200)
-        Bulto(2, 600)
+        Bulto(1, 1200, 30, "8")
+        Bulto(2, 600, 30, "8")
         EnVentana(
             Sub()
                 Dim v = AbrirPorte(Porte, 0, Ruta, Empleado)

@@ -127,10 +127,7 @@ Public Module Apoyo
         ventana.revisionbl = revision
         ventana.rutabl = ruta
         ventana._auth_id = empleado
-        ventana.Show()
-        Application.DoEvents()
-        Assert.False(ventana.IsDisposed, "Bultos_Load falló")
-        Return ventana
+        Return Mostrar(ventana)
     End Function
 
     ''' <summary>
@@ -140,6 +137,13 @@ Public Module Apoyo
         Dim ventana As New Bultos()
         ventana.bulto_espera = 1
         ventana._auth_id = empleado
+        Return Mostrar(ventana)
+    End Function
+
+    ''' <summary>
+    ''' Muestra la ventana y comprueba que Bultos_Load no la cerró con un error.
+    ''' </summary>
+    Private Function Mostrar(ventana As Bultos) As Bultos
         ventana.Show()
         Application.DoEvents()
         Assert.False(ventana.IsDisposed, "Bultos_Load falló")

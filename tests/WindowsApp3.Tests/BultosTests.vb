@@ -16,11 +16,7 @@ Public Class BultosTests
     ''' Un bulto del porte de prueba ya guardado (Madrid a Coruña), con su reparto al asunto 1.
     ''' </summary>
     Private Shared Sub BultoGuardado(orden As Integer, largo As Integer, peso As Integer, persona As String)
-        Insertar("prts_bultos", "id_porte_cabecera", Porte, "revision_porte", 0, "id_ruta", Ruta, "origen", 1, "destino", 2,
-                 "largo", largo, "alto", 500, "ancho", 400, "peso", peso, "tipo_bulto", "Caja", "apilable", "Sí", "fragil", "No",
-                 "documentacion", "No", "medios_carga", "Manual", "medios_descarga", "Manual", "aereo_maritimo", "No aplica",
-                 "paletizado", "Correcto", "tipo_contenedor", "No aplica", "orden_bulto", orden, "clasificacion", "Materiales",
-                 "PersonaDestino", persona)
+        Bulto(orden, largo, peso, persona)
         Insertar("prts_porcentajecostebulto", "id_bulto", orden, "id_asunto", 1, "porcentaje", 100)
     End Sub
 

@@ -52,4 +52,15 @@ Public Module Datos
         Insertar("prts_datos_porte", "id_porte_cabecera", Porte, "revision_porte", 0, "transporte", transporte, "incluye_BEE", bee)
         Insertar("prts_estados_porte", "id_propio", Porte, "revision", 0, "id_tipo_estado", estado, "fecha_inicio", New DateTime(2026, 12, 1), "cod_empleado", 7)
     End Sub
+
+    ''' <summary>
+    ''' Un bulto guardado del porte, de Madrid (1) a Coruña (2), de 500 de alto y 400 de ancho.
+    ''' </summary>
+    Public Sub Bulto(orden As Integer, largo As Integer, peso As Integer, persona As String, Optional revision As Integer = 0)
+        Insertar("prts_bultos", "id_porte_cabecera", Porte, "revision_porte", revision, "id_ruta", Ruta, "origen", 1, "destino", 2,
+                 "largo", largo, "alto", 500, "ancho", 400, "peso", peso, "tipo_bulto", "Caja", "apilable", "Sí", "fragil", "No",
+                 "documentacion", "No", "medios_carga", "Manual", "medios_descarga", "Manual", "aereo_maritimo", "No aplica",
+                 "paletizado", "Correcto", "tipo_contenedor", "No aplica", "orden_bulto", orden, "clasificacion", "Materiales",
+                 "PersonaDestino", persona)
+    End Sub
 End Module

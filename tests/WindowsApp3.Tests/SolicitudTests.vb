@@ -9,13 +9,6 @@ Public Class SolicitudTests
     Private Const Subidos As String = "Los archivos seleccionados han sido subidos"
     Private Const Destinos As String = "portes@transportes.example, ana@transportes.example, almacen.madrid@transportes.example, luis@transportes.example, almacen.coruna@transportes.example"
 
-    ''' <summary>
-    ''' Un bulto del porte, de Almacén Madrid a Almacén Coruña, para Luis Gil.
-    ''' </summary>
-    Private Sub UnBulto(revision As Integer)
-        Insertar("prts_bultos", "id_porte_cabecera", Porte, "revision_porte", revision, "id_ruta", Ruta, "origen", 1, "destino", 2, "orden_bulto", 1, "largo", 400, "alto", 300, "ancho", 200, "peso", 5, "tipo_bulto", "Caja", "PersonaDestino", "Luis Gil", "clasificacion", "Materiales", "apilable", "Sí", "fragil", "No", "documentacion", "", "medios_carga", "", "medios_descarga", "", "aereo_maritimo", "", "paletizado", "", "tipo_contenedor", "")
-    End Sub
-
     Private Sub Vaciar(carpeta As String)
         IO.Directory.CreateDirectory(carpeta)
         For Each f In IO.Directory.GetFiles(carpeta)
@@ -84,7 +77,7 @@ Public Class SolicitudTests
     <Fact>
     Public Sub SolicitarPorteAgencia()
         PorteCon("Agencia", 1)
-        UnBulto(0)
+        Bulto(1, 400, 5, "Luis Gil")
         Insertar("uploads", "id_upload", 57, "nombre_fichero", "albaran", "extension", "pdf")
         Insertar("prts_uploads_portes", "id_upload", 57, "id_propio", Porte)
         Vaciar(Subidas)
@@ -121,7 +114,7 @@ Public Class SolicitudTests
         Valor("UPDATE prts_cabecera_portes SET revision_porte = 1")
         Valor("UPDATE prts_datos_porte SET revision_porte = 1")
         Insertar("prts_coste_transportistas", "id_propio", Porte, "revision", 1, "id_agencia", 5, "precio_base", 300, "disponibilidad", 0, "suplemento", 0, "aereo_maritimo", 0, "total", 300)
-        UnBulto(1)
+        Bulto(1, 400, 5, "Luis Gil", 1)
         Vaciar(Buzon)
         EnVentana(
             Sub()
@@ -153,7 +146,7 @@ Public Class SolicitudTests
         For Each caso In casos
             Dim d = caso.Item1
             PorteCon(d(0), 1)
-            If d(1) <> "" Then UnBulto(0)
+            If d(1) <> "" Then Bulto(1, 400, 5, "Luis Gil")
             Vaciar(Buzon)
             Dim abierta As Boolean
             EnVentana(
