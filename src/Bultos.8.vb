@@ -339,6 +339,16 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
             consulta = "DELETE FROM prts_porcentajecostebulto WHERE id_bulto IN (" + String.Join(",", rowIndexList.ToArray()) + ")"
             cnx.manipuladorDatos(consulta)
 
+            ' The same goes for their agency cost rows, which would otherwise still count in the
+            ' shipment totals.
+            Dim cmd_costes As New MySqlCommand("", cnx.conexion)
+            Dim marcas As New List(Of String)
+            For n As Integer = 0 To rowIndexList.Count - 1
+                marcas.Add("@id" & n)
+                cmd_costes.Parameters.AddWithValue("@id" & n, rowIndexList(n))
+            Next
+            cmd_costes.CommandText = "DELETE FROM prts_coste_bulto_ag WHERE id_bulto IN (" + String.Join(",", marcas) + ")"
+            cmd_costes.ExecuteNonQuery()
 
             consulta = "DELETE FROM prts_bultos WHERE id_bulto IN (" + String.Join(",", rowIndexList.ToArray()) + ")"
             cnx.manipuladorDatos(consulta)

@@ -141,6 +141,7 @@ Public Class BultosTests
         PorteCon("Agencia", 1)
         For i = 1 To 3
             BultoGuardado(i, 1000 * i, 10 * i, "Luis Gil")
+            Insertar("prts_coste_bulto_ag", "id_propio", Porte, "revision", 0, "id_bulto", i, "id_agencia", "1", "servicio", "19:00", "concepto", "Precio base", "importe", i & ".00")
         Next
         EnVentana(
             Sub()
@@ -149,6 +150,14 @@ Public Class BultosTests
                 v.Button5.PerformClick()
                 Assert.Equal("1|1|1000;3|2|3000", Lista("SELECT id_bulto, orden_bulto, largo FROM prts_bultos ORDER BY id_bulto"))
                 Assert.Equal("1;3", Lista("SELECT id_bulto FROM prts_porcentajecostebulto ORDER BY id_bulto"))
+                Assert.Equal("1;3", Lista("SELECT id_bulto FROM prts_coste_bulto_ag ORDER BY id_bulto"))
+                ' Al salir de la rejilla el total de MRW 19:00 es el de los bultos que quedan.
+                v.Activate()
+                v.DataGridView1.Focus()
+                Application.DoEvents()
+                v.TextBox4.Focus()
+                Application.DoEvents()
+                Assert.Equal("4,00", v.TextBox15.Text)
                 Assert.Equal("2", v.TextBox3.Text)
                 Assert.Equal(2, v.DataGridView1.Rows.Count - 1)
                 Assert.Equal(2, v.DataGridView1.Item(1, 1).Value)
