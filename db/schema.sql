@@ -53,7 +53,7 @@ CREATE TABLE IF NOT EXISTS prts_bulto_espera (
   id_bulto_espera INT AUTO_INCREMENT PRIMARY KEY, id_porte_propio INT, revision INT, origen INT, destino INT,
   largo INT, alto INT, ancho INT, peso INT, dimensiones INT, volumen INT, tipo_bulto VARCHAR(255), apilable VARCHAR(255),
   fragil VARCHAR(255), paletizado VARCHAR(255), persona_contacto_origen INT, persona_contacto_destino INT, asunto INT,
-  fecha_entrega DATE, coste_estimado VARCHAR(255), bulto_independiente VARCHAR(255), clasificacion VARCHAR(255),
+  fecha_entrega DATE, coste_estimado DECIMAL(12,2), bulto_independiente VARCHAR(255), clasificacion VARCHAR(255),
   medios_carga VARCHAR(255), medios_descarga VARCHAR(255), fecha_envio DATE, id_bulto INT
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -111,8 +111,8 @@ CREATE TABLE IF NOT EXISTS prts_servicios (
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS prts_coste_transportistas (
-  id INT AUTO_INCREMENT PRIMARY KEY, id_propio INT, revision INT, id_agencia INT, precio_base VARCHAR(255),
-  disponibilidad VARCHAR(255), suplemento VARCHAR(255), aereo_maritimo VARCHAR(255), total VARCHAR(255)
+  id INT AUTO_INCREMENT PRIMARY KEY, id_propio INT, revision INT, id_agencia INT, precio_base DECIMAL(12,2),
+  disponibilidad DECIMAL(12,2), suplemento DECIMAL(12,2), aereo_maritimo DECIMAL(12,2), total DECIMAL(12,2)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS historico_lineas_empleados (

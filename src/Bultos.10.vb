@@ -203,25 +203,25 @@ Partial Public Class Bultos
         End Try
     End Sub
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        If Not cnx.isOpen Then
-            cnx.abrirConexion()
-        End If
-        ' MAX returns a single row, NULL when the route has no packages. NULL becomes 0, which
-        ' blocks saving.
-        Dim consulta_bulto As String = "SELECT  MAX(bl.orden_bulto) AS bulto " &
-                                    "FROM prts_bultos as bl " &
-                                    "WHERE bl.id_ruta=" & enteroSql(TextBox86.Text)
-        Dim orden_bulto As Integer = 0
-        lect = cnx.consulta(consulta_bulto)
-        While lect.Read()
-            orden_bulto = IIf(IsDBNull(lect("bulto")), 0, lect("bulto"))
-        End While
-        lect.Close()
-        If orden_bulto = 0 Then
-            MsgBox("no ha generado ningún bulto.")
-            Return
-        End If
         Try
+            If Not cnx.isOpen Then
+                cnx.abrirConexion()
+            End If
+            ' MAX returns a single row, NULL when the route has no packages. NULL becomes 0, which
+            ' blocks saving.
+            Dim consulta_bulto As String = "SELECT  MAX(bl.orden_bulto) AS bulto " &
+                                        "FROM prts_bultos as bl " &
+                                        "WHERE bl.id_ruta=" & enteroSql(TextBox86.Text)
+            Dim orden_bulto As Integer = 0
+            lect = cnx.consulta(consulta_bulto)
+            While lect.Read()
+                orden_bulto = IIf(IsDBNull(lect("bulto")), 0, lect("bulto"))
+            End While
+            lect.Close()
+            If orden_bulto = 0 Then
+                MsgBox("no ha generado ningún bulto.")
+                Return
+            End If
             ' For a shipment not in "Agencia" mode, the service is fixed at 19:00, the parcel
             ' couriers are refused, and transport costs must already be saved for this shipment
             ' and revision.

@@ -15,8 +15,7 @@ Partial Public Class Bultos
     ''' <summary>
     ''' Builds and sends the "requested" notice for the porte whose id is in TextBox45. Recipients
     ''' are appended to formportes.destinatarios, then the shared tables are refilled and rendered
-    ''' to HTML. Any failure ends up in the Catch and is only shown in a message box; the caller is
-    ''' never told whether the mail went out.
+    ''' to HTML. Any failure is shown in a message box and raised again to the caller.
     ''' </summary>
     Public Sub mandar_email_solicitado()
 
@@ -54,10 +53,10 @@ cp.id_porte_cabecera = @idPorte And hle.f_fin Is NULL"
             cmdemailsolicitante.Parameters.AddWithValue("@idPorte", TextBox45.Text)
             lect = cmdemailsolicitante.ExecuteReader()
 
-            ' Only the email from the last row read is kept. With no rows the variable stays
-            ' Nothing and no address is added.
+            ' Only the email from the last row read is kept. With no rows, or no email in the last
+            ' row, the variable stays Nothing and no address is added.
             Do While lect.Read()
-                emaildatoscontorigen = lect("email")
+                emaildatoscontorigen = IIf(IsDBNull(lect("email")), Nothing, lect("email"))
 
             Loop
 
@@ -88,7 +87,7 @@ cp.id_porte_cabecera = @idPorte"
             lect = cmdemailcontact.ExecuteReader()
 
             Do While lect.Read()
-                emaildatoscontorigen1 = lect("email")
+                emaildatoscontorigen1 = IIf(IsDBNull(lect("email")), Nothing, lect("email"))
 
             Loop
 
@@ -482,7 +481,11 @@ WHERE
             cnx.cerrarConexion()
 
         Catch ex As Exception
-            MsgBox("Error numero: " & Err.Description, Err.Number, Err.Description)
+            MsgBox("Error numero " & Err.Number & ": " & Err.Description)
+            If lect IsNot Nothing Then lect.Close()
+            cnx.cerrarConexion()
+            ' The caller must not go on as if the notice had been sent.
+            Throw
         End Try
 
 

@@ -63,19 +63,19 @@ Partial Public Class Bultos
                         For Each ctrl2 As Control In GroupBox7.Controls
                             If TypeOf ctrl2 Is TextBox Then
                                 If ctrl2.Location.X = X And ctrl2.Location.Y = 43 Then
-                                    precio_base = FormatNumber(IIf(ctrl2.Text = "", 0, ctrl2.Text), 2)
+                                    precio_base = CDec(IIf(ctrl2.Text = "", 0, ctrl2.Text)).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
                                 End If
                                 If ctrl2.Location.X = X And ctrl2.Location.Y = 69 Then
-                                    disponibilidad = FormatNumber(IIf(ctrl2.Text = "", 0, ctrl2.Text), 2)
+                                    disponibilidad = CDec(IIf(ctrl2.Text = "", 0, ctrl2.Text)).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
                                 End If
                                 If ctrl2.Location.X = X And ctrl2.Location.Y = 95 Then
-                                    suplemento = FormatNumber(IIf(ctrl2.Text = "", 0, ctrl2.Text), 2)
+                                    suplemento = CDec(IIf(ctrl2.Text = "", 0, ctrl2.Text)).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
                                 End If
                                 If ctrl2.Location.X = X And ctrl2.Location.Y = 121 Then
-                                    aereo_maritimo = FormatNumber(IIf(ctrl2.Text = "", 0, ctrl2.Text), 2)
+                                    aereo_maritimo = CDec(IIf(ctrl2.Text = "", 0, ctrl2.Text)).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
                                 End If
                                 If ctrl2.Location.X = X And ctrl2.Location.Y = 156 Then
-                                    total = FormatNumber(IIf(ctrl2.Text = "", 0, ctrl2.Text), 2)
+                                    total = CDec(IIf(ctrl2.Text = "", 0, ctrl2.Text)).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
                                 End If
                             End If
                         Next
@@ -103,6 +103,7 @@ Partial Public Class Bultos
             cnx.cerrarConexion()
         Catch ex2 As Exception
             MsgBox("Error numero " & Err.Number & ": " & Err.Description)
+            cnx.cerrarConexion()
         End Try
     End Sub
 
@@ -459,6 +460,8 @@ Partial Public Class Bultos
 
 
     Private Sub ButtonSubir_Click(sender As Object, e As EventArgs) Handles ButtonSubir.Click
+        ' Files already on the server, removed again if a later step fails.
+        Dim subidos As New List(Of String)
         Try
             If cnx.isOpen = False Then
                 cnx.abrirConexion()
@@ -480,17 +483,18 @@ Partial Public Class Bultos
                 Dim id_upload As Long = cnx.ultimo_id("uploads")
 
                 'PARTE DE SUBIR LOS ARCHIVOS
-                Dim conn_SFTP As SftpClient
-                conn_SFTP = New SftpClient(Configuration.ConfigurationManager.AppSettings("ServidorSFTP"), 222, "sftp_user", "SFTP_PASSWORD")
-                conn_SFTP.Connect()
+                Using conn_SFTP As New SftpClient(Configuration.ConfigurationManager.AppSettings("ServidorSFTP"), 222, "sftp_user", "SFTP_PASSWORD")
+                    conn_SFTP.Connect()
 
-                conn_SFTP.ChangeDirectory("/var/www/html/portalSolvirel/uploads/portes/")
+                    conn_SFTP.ChangeDirectory("/var/www/html/portalSolvirel/uploads/portes/")
 
-                Dim strm As FileStream = New FileStream(filename, FileMode.Open)
-                conn_SFTP.BufferSize = 4 * 1024 ' bypass Payload error large files
-                conn_SFTP.UploadFile(strm, id_upload & "." & extension, CType(Nothing, Action(Of ULong)))
-                strm.Close()
-                conn_SFTP.Disconnect()
+                    Using strm As FileStream = New FileStream(filename, FileMode.Open)
+                        conn_SFTP.BufferSize = 4 * 1024 ' bypass Payload error large files
+                        conn_SFTP.UploadFile(strm, id_upload & "." & extension, CType(Nothing, Action(Of ULong)))
+                        subidos.Add(id_upload & "." & extension)
+                    End Using
+                    conn_SFTP.Disconnect()
+                End Using
                 Dim insert_proyectos_uploads As String = "INSERT INTO prts_uploads_portes (id_upload, id_propio) VALUES (" & id_upload & ", " & id_propio & ")"
                 cnx.manipuladorDatos(insert_proyectos_uploads)
 
@@ -500,9 +504,22 @@ Partial Public Class Bultos
             cnx.mytrans.Commit()
             cnx.cerrarConexion()
         Catch ex As Exception
-            cnx.mytrans.Rollback()
-
-
+            MsgBox("Error: " & ex.Message)
+            If cnx.isOpen() AndAlso cnx.mytrans IsNot Nothing Then cnx.mytrans.Rollback()
+            cnx.cerrarConexion()
+            ' The rows of the files already sent are rolled back, so the files go too.
+            If subidos.Count > 0 Then
+                Try
+                    Using conn_SFTP As New SftpClient(Configuration.ConfigurationManager.AppSettings("ServidorSFTP"), 222, "sftp_user", "SFTP_PASSWORD")
+                        conn_SFTP.Connect()
+                        For Each subido In subidos
+                            conn_SFTP.DeleteFile("/var/www/html/portalSolvirel/uploads/portes/" & subido)
+                        Next
+                    End Using
+                Catch ex2 As Exception
+                    MsgBox("Error: " & ex2.Message)
+                End Try
+            End If
         End Try
     End Sub
     Private Sub TextBox9_TextChanged(sender As Object, e As EventArgs) Handles TextBox9.TextChanged

@@ -50,17 +50,20 @@ Partial Public Class Bultos
 
         Dim valor_minimo As Double = 100000
 
-        ' Each cost field is read with Val, which gives 0 for empty or non-numeric text. The
-        ' search starts from 100000, so if no field is below that value, 100000 becomes the
-        ' estimated cost.
-        If FormatNumber(Val(TextBox37.Text), 2) < valor_minimo Then
-            valor_minimo = FormatNumber(Val(TextBox37.Text), 2)
-        ElseIf FormatNumber(Val(TextBox42.Text), 2) < valor_minimo Then
-            valor_minimo = FormatNumber(Val(TextBox42.Text), 2)
-        ElseIf FormatNumber(Val(TextBox107.Text), 2) < valor_minimo Then
-            valor_minimo = FormatNumber(Val(TextBox107.Text), 2)
-        ElseIf FormatNumber(Val(TextBox111.Text), 2) < valor_minimo Then
-            valor_minimo = FormatNumber(Val(TextBox111.Text), 2)
+        ' The lowest of the filled cost fields, read in the current culture; an empty field is
+        ' skipped. The search starts from 100000, so if no field is below that value, 100000
+        ' becomes the estimated cost.
+        If TextBox37.Text <> "" AndAlso FormatNumber(CDbl(TextBox37.Text), 2) < valor_minimo Then
+            valor_minimo = FormatNumber(CDbl(TextBox37.Text), 2)
+        End If
+        If TextBox42.Text <> "" AndAlso FormatNumber(CDbl(TextBox42.Text), 2) < valor_minimo Then
+            valor_minimo = FormatNumber(CDbl(TextBox42.Text), 2)
+        End If
+        If TextBox107.Text <> "" AndAlso FormatNumber(CDbl(TextBox107.Text), 2) < valor_minimo Then
+            valor_minimo = FormatNumber(CDbl(TextBox107.Text), 2)
+        End If
+        If TextBox111.Text <> "" AndAlso FormatNumber(CDbl(TextBox111.Text), 2) < valor_minimo Then
+            valor_minimo = FormatNumber(CDbl(TextBox111.Text), 2)
         End If
 
         Dim costeestimado As Double = valor_minimo
@@ -91,13 +94,13 @@ Partial Public Class Bultos
                 ' Here bulto_independiente is 'NO' because the parcel goes inside another package;
                 ' the other branch stores 'SI'. STR_TO_DATE parses day/month/year, so the current
                 ' culture's short date format must be in that order.
-                Dim query_incluir_bulto_porte_referencia As String = "INSERT INTO prts_bulto_espera (origen, destino, largo, alto, ancho, peso, dimensiones, volumen, tipo_bulto, apilable, fragil, paletizado, persona_contacto_origen, persona_contacto_destino, asunto, fecha_entrega, coste_estimado, bulto_independiente, clasificacion, medios_carga, medios_descarga) VALUES ('" & origen & "', '" & destino & "', '" & largo & "', '" & alto & "', '" & ancho & "', '" & peso & "', '" & dimensiones & "', '" & volumen & "', '" & EscaparSql(tipo_bulto) & "', '" & EscaparSql(apilable) & "', '" & EscaparSql(fragil) & "', '" & paletizado & "', '" & EscaparSql(_auth_id) & "', '" & EscaparSql(persona_contacto_origen) & "', '" & EscaparSql(persona_contacto_destino) & "', STR_TO_DATE('" & fecha_recogida.ToShortDateString & "', '%d/%m/%Y'), '" & costeestimado & "', 'NO', '" & EscaparSql(clase) & "', '" & EscaparSql(medios_carga) & "', '" & EscaparSql(medios_descarga) & "')"
+                Dim query_incluir_bulto_porte_referencia As String = "INSERT INTO prts_bulto_espera (origen, destino, largo, alto, ancho, peso, dimensiones, volumen, tipo_bulto, apilable, fragil, paletizado, persona_contacto_origen, persona_contacto_destino, asunto, fecha_entrega, coste_estimado, bulto_independiente, clasificacion, medios_carga, medios_descarga) VALUES ('" & origen & "', '" & destino & "', '" & largo & "', '" & alto & "', '" & ancho & "', '" & peso & "', '" & dimensiones & "', '" & volumen & "', '" & EscaparSql(tipo_bulto) & "', '" & EscaparSql(apilable) & "', '" & EscaparSql(fragil) & "', '" & paletizado & "', '" & EscaparSql(_auth_id) & "', '" & EscaparSql(persona_contacto_origen) & "', '" & EscaparSql(persona_contacto_destino) & "', STR_TO_DATE('" & fecha_recogida.ToShortDateString & "', '%d/%m/%Y'), '" & costeestimado.ToString(Globalization.CultureInfo.InvariantCulture) & "', 'NO', '" & EscaparSql(clase) & "', '" & EscaparSql(medios_carga) & "', '" & EscaparSql(medios_descarga) & "')"
                 cnx.manipuladorDatos(query_incluir_bulto_porte_referencia)
 
             ElseIf mensaje = vbNo Then
                 MessageBox.Show("Este paquete será enviado como un bulto independiente", "Bulto en Espera")
 
-                Dim query_excluir_bulto_porte_referencia As String = "INSERT INTO prts_bulto_espera (origen, destino, largo, alto, ancho, peso, dimensiones, volumen, tipo_bulto, apilable, fragil, paletizado, persona_contacto_origen, persona_contacto_destino, asunto, fecha_entrega, coste_estimado, bulto_independiente, clasificacion, medios_carga, medios_descarga) VALUES ('" & origen & "', '" & destino & "', '" & largo & "', '" & alto & "', '" & ancho & "', '" & peso & "', '" & dimensiones & "', '" & volumen & "', '" & EscaparSql(tipo_bulto) & "', '" & EscaparSql(apilable) & "', '" & EscaparSql(fragil) & "', '" & paletizado & "', '" & EscaparSql(_auth_id) & "', '" & EscaparSql(persona_contacto_origen) & "', '" & EscaparSql(persona_contacto_destino) & "', STR_TO_DATE('" & fecha_recogida.ToShortDateString & "', '%d/%m/%Y'), '" & costeestimado & "', 'SI', '" & EscaparSql(clase) & "', '" & EscaparSql(medios_carga) & "', '" & EscaparSql(medios_descarga) & "')"
+                Dim query_excluir_bulto_porte_referencia As String = "INSERT INTO prts_bulto_espera (origen, destino, largo, alto, ancho, peso, dimensiones, volumen, tipo_bulto, apilable, fragil, paletizado, persona_contacto_origen, persona_contacto_destino, asunto, fecha_entrega, coste_estimado, bulto_independiente, clasificacion, medios_carga, medios_descarga) VALUES ('" & origen & "', '" & destino & "', '" & largo & "', '" & alto & "', '" & ancho & "', '" & peso & "', '" & dimensiones & "', '" & volumen & "', '" & EscaparSql(tipo_bulto) & "', '" & EscaparSql(apilable) & "', '" & EscaparSql(fragil) & "', '" & paletizado & "', '" & EscaparSql(_auth_id) & "', '" & EscaparSql(persona_contacto_origen) & "', '" & EscaparSql(persona_contacto_destino) & "', STR_TO_DATE('" & fecha_recogida.ToShortDateString & "', '%d/%m/%Y'), '" & costeestimado.ToString(Globalization.CultureInfo.InvariantCulture) & "', 'SI', '" & EscaparSql(clase) & "', '" & EscaparSql(medios_carga) & "', '" & EscaparSql(medios_descarga) & "')"
                 cnx.manipuladorDatos(query_excluir_bulto_porte_referencia)
 
             Else

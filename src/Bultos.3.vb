@@ -71,6 +71,7 @@ Partial Public Class Bultos
             While lect.Read
                 ComboBox4.Text = IIf(IsDBNull(lect("id_agencia")), "", lect("id_agencia"))
             End While
+            lect.Close()
         End If
     End Sub
     Private Sub MRW_SEUR()
@@ -136,10 +137,10 @@ WHERE ze.provincia= '" & MySqlHelper.EscapeString(If(provincia, "")) & "' AND ze
             Dim cpeso As Integer
             ' The MRW rate table is keyed by multiples of 5 kg, so other weights are rounded to a
             ' multiple of 5 through funciones.Redondeo.
-            If Int32.Parse(TextBox8.Text) Mod 5 = 0 Then
-                cpeso = Int32.Parse(TextBox8.Text)
+            If Double.Parse(TextBox8.Text) Mod 5 = 0 Then
+                cpeso = Double.Parse(TextBox8.Text)
             Else
-                cpeso = funciones.Redondeo(Int32.Parse(TextBox8.Text) / 5, 0) * 5
+                cpeso = funciones.Redondeo(Double.Parse(TextBox8.Text) / 5, 0) * 5
             End If
             Dim basepeso As Integer = 0
             Dim adicionalpeso As Integer = 0
@@ -255,14 +256,14 @@ WHERE ze.provincia= '" & MySqlHelper.EscapeString(If(provincia, "")) & "' AND ze
             End While
             lect.Close()
             Dim tipoSEUR As String = ""
-            Dim consultatipoSEUR As String = "SELECT tipo_seur FROM prts_zonas_envio WHERE prts_zonas_envio.provincia='" & MySqlHelper.EscapeString(If(provincia, "")) & "'"
-            lect = cnx.consulta(consultatipoSEUR)
+            Dim consultatipoSEUR As String = "SELECT tipo_seur FROM prts_zonas_envio WHERE prts_zonas_envio.provincia='" & MySqlHelper.EscapeString(If(provincia, "")) & "' AND prts_zonas_envio.origen=(SELECT p.cod_prov FROM provincias AS p LEFT JOIN prts_direcciones_envio AS de ON de.provincia=p.provincia WHERE de.id_direccionDelegacion=@p0)"
+            lect = cnx.consulta(consultatipoSEUR, ComboBox1.SelectedValue)
             While lect.Read
                 tipoSEUR = lect("tipo_seur")
             End While
             lect.Close()
             Dim servicio As String = l.Text
-            Dim peso As Integer = Int32.Parse(TextBox8.Text)
+            Dim peso As Integer = Double.Parse(TextBox8.Text)
             Dim basepeso As Integer = 0
             Dim adicionalpeso As Integer = 0
             ' Only the 19:00 service goes past the 290 kg row, charging per extra kilo. For

@@ -4,7 +4,7 @@ Partial Public Class Bultos
     Inherits System.Windows.Forms.Form
 
     Private Sub EntregaSabadoSEUR()
-        Dim fecha_llega As Date
+        Dim fecha_llega As Date = DateTimePicker1.Value
         Try
             If cnx.isOpen = False Then
                 cnx.abrirConexion()
@@ -20,8 +20,7 @@ Partial Public Class Bultos
             Else        'sino agarra la fecha de la glosa
                 consulta = "SELECT Fecha_llegada FROM prts_elementos_ruta WHERE prts_elementos_ruta.id_ruta= '" & MySqlHelper.EscapeString(TextBox86.Text) & "' AND prts_elementos_ruta.id_direccionDelegacion= " & ComboBox2.SelectedValue
                 lect = cnx.consulta(consulta)
-                ' If no row matches, fecha_llega keeps Date's default value. DateTimePicker
-                ' rejects that value below, which ends in the generic error message.
+                ' If no row matches, fecha_llega keeps the date already in the picker.
                 While lect.Read
                     fecha_llega = lect("Fecha_llegada")
                 End While
@@ -60,9 +59,9 @@ Partial Public Class Bultos
         Try
             Dim valor As Double = 166.65
 
-            ' Or evaluates all three operands. An empty or non-numeric TextBox5 or TextBox6 throws
-            ' even when TextBox4 is above 3000, and nothing is written.
-            If Val(TextBox4.Text) > 3000 Or Double.Parse(TextBox5.Text) > 3000 Or Double.Parse(TextBox6.Text) > 3000 Then
+            ' Or evaluates all three operands. An empty TextBox5 or TextBox6 counts as 0; a
+            ' non-numeric one throws even when TextBox4 is above 3000, and nothing is written.
+            If Val(TextBox4.Text) > 3000 Or Double.Parse(IIf(TextBox5.Text = "", 0, TextBox5.Text)) > 3000 Or Double.Parse(IIf(TextBox6.Text = "", 0, TextBox6.Text)) > 3000 Then
                 TextBox58.Text = FormatNumber(valor, 2)
                 TextBox57.Text = FormatNumber(valor, 2)
                 TextBox56.Text = FormatNumber(valor, 2)
@@ -131,8 +130,8 @@ Partial Public Class Bultos
     ''' </summary>
     Private Sub fijopesoSEUR()
         ' This local zona_envio_seur hides the field of the same name. The zone here comes from
-        ' the destination province alone, and the field set by obtener_zona is neither read nor
-        ' changed.
+        ' the destination province and the origin address's province, and the field set by
+        ' obtener_zona is neither read nor changed.
         Dim provincia, zona_envio_seur As String
         Dim consulta As String
         Try
@@ -169,8 +168,8 @@ Partial Public Class Bultos
             End While
             lect.Close()
 
-            consulta = "SELECT tipo_seur FROM prts_zonas_envio WHERE prts_zonas_envio.provincia='" & MySqlHelper.EscapeString(provincia) & "'"
-            lect = cnx.consulta(consulta)
+            consulta = "SELECT tipo_seur FROM prts_zonas_envio WHERE prts_zonas_envio.provincia='" & MySqlHelper.EscapeString(provincia) & "' AND prts_zonas_envio.origen=(SELECT p.cod_prov FROM provincias AS p LEFT JOIN prts_direcciones_envio AS de ON de.provincia=p.provincia WHERE de.id_direccionDelegacion=@p0)"
+            lect = cnx.consulta(consulta, ComboBox1.SelectedValue)
             While lect.Read
                 zona_envio_seur = lect("tipo_seur")
             End While
@@ -279,12 +278,12 @@ WHERE de.id_direccionDelegacion= " & ComboBox2.SelectedValue
             precio_adcional = 0
             adicional = 0
 
-            ' The weight must be a whole number, because Int32.Parse throws on an empty or decimal
-            ' entry. The error is reported and the passed box is left unchanged.
-            If Int32.Parse(TextBox8.Text) Mod 5 = 0 Then
-                pesito = Int32.Parse(TextBox8.Text)
+            ' The weight may carry decimals; Double.Parse throws on an empty entry. The error is
+            ' reported and the passed box is left unchanged.
+            If Double.Parse(TextBox8.Text) Mod 5 = 0 Then
+                pesito = Double.Parse(TextBox8.Text)
             Else
-                pesito = funciones.Redondeo(Int32.Parse(TextBox8.Text) / 5, 0) * 5
+                pesito = funciones.Redondeo(Double.Parse(TextBox8.Text) / 5, 0) * 5
             End If
 
             Dim pesofijo, peso_adicional As Integer

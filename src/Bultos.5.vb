@@ -56,6 +56,7 @@ Partial Public Class Bultos
                 TextBox125.Text = FormatNumber(precios19, 2)
                 TextBox126.Text = FormatNumber(precios12, 2)
                 TextBox127.Text = FormatNumber(precios10, 2)
+                cnx.cerrarConexion()
 
 
             End If
@@ -71,7 +72,8 @@ Partial Public Class Bultos
     End Sub
     ''' <summary>
     ''' The price is written into sender, and l supplies the service name. The weight comes from
-    ''' TextBox8 and must parse as an integer; otherwise the generic handler shows the message.
+    ''' TextBox8 and must parse as a number, rounded to whole kilograms; otherwise the generic
+    ''' handler shows the message.
     ''' </summary>
     Private Function PrecioBaseTNT(ByVal sender As TextBox, ByVal l As Label)
         Try
@@ -84,7 +86,7 @@ Partial Public Class Bultos
             Dim peso As Integer
             Dim preciobase As Decimal = 0
             Dim preciormd As Decimal = 0
-            peso = Integer.Parse(TextBox8.Text)
+            peso = Double.Parse(TextBox8.Text)
 
             Dim numBaseTNT As Integer = 0
             Dim numRmdTNT As Integer = 0
@@ -206,7 +208,7 @@ Partial Public Class Bultos
             Dim provIni As Integer
             Dim provDes As Integer
 
-            numBultos = Integer.Parse(TextBox8.Text)
+            numBultos = Double.Parse(TextBox8.Text)
             ' dependiendo del numero de bultos, multiplicamos el precio por bulto de cada servico dependiendo de donde se envie
             If numBultos > 50 Then
                 kgMATotalesLocal = 1 * 50
@@ -538,8 +540,10 @@ WHERE de.id_direccionDelegacion= @id"
 
     Private Sub EliminarFiltro(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            ' The button's parent is its row GroupBox, so the whole row is removed.
+            ' The button's parent is its row GroupBox, so the whole row is removed, and disposed
+            ' once the click that removed it is over.
             GroupBox1.Controls.Remove(sender.parent)
+            BeginInvoke(New MethodInvoker(AddressOf CType(sender.parent, Control).Dispose))
             ReordenarFiltros()
             Dim sumaporcent As Integer = 0
             For Each c As Control In GroupBox1.Controls

@@ -128,6 +128,7 @@ WHERE r.id_ruta= " & Val(TextBox86.Text) & " AND cp.revision_porte = @revision"
             Dim t_porcent As Integer = 0
             For Each c As Control In Me.GroupBox1.Controls 'Recorremos los controles de GroupBox
                 Dim v_porcent As Integer = 0
+                Dim caja_porcent As Control = Nothing
                 If (TypeOf c Is GroupBox) Then 'Si es un groupbox lo tratamos
                     For Each txt As Control In c.Controls 'Recorremos los controles del GroupBox
                         If (TypeOf txt Is TextBox) Then 'Si es un objeto tipo TextBox
@@ -138,6 +139,7 @@ WHERE r.id_ruta= " & Val(TextBox86.Text) & " AND cp.revision_porte = @revision"
                                 ' text. If a group holds several text boxes, only the last one
                                 ' read counts for that group.
                                 v_porcent = Val(txt.Text)
+                                caja_porcent = txt
                                 If (v_porcent > 99) Then 'Si es mayor que 99 sincera para que valga 0
                                     v_porcent = 0
                                     sender.text = v_porcent
@@ -149,9 +151,8 @@ WHERE r.id_ruta= " & Val(TextBox86.Text) & " AND cp.revision_porte = @revision"
                     ' boxes of 60 and 50, the second becomes 99 - 60 = 39 and TextBox2 shows 1.
                     If (t_porcent + v_porcent > 99) Then 'Miramos que el oficial sea 100 y sino ponemos en la ultima caja los puntos que quedan para llegar a 100
                         v_porcent = Val(99 - t_porcent)
-                        ' The clamped value goes into the box that raised the event, not into the
-                        ' box being read.
-                        sender.text = v_porcent
+                        ' The clamped value goes into the box being read, the one that passes 99.
+                        caja_porcent.Text = v_porcent
                     End If
                     t_porcent = t_porcent + v_porcent 'Sumamos el porcentaje que lleva el total
                 End If

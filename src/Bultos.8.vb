@@ -117,6 +117,9 @@ Partial Public Class Bultos
             posiciony = Objeto.Location.Y
 
             If TypeOf Objeto Is TextBox Then
+                ' Reset first so a cell with no stored row for this package shows 0.00 instead of
+                ' the value of the package looked at before.
+                Objeto.Text = "0.00"
                 For Each ControlLbl As Control In GroupBox2.Controls
                     If TypeOf ControlLbl Is Label Then
                         If ControlLbl.Location.X = posicionx Then
@@ -227,6 +230,8 @@ Partial Public Class Bultos
 
         Next
 
+        cnx.cerrarConexion()
+
     End Function
 
     Private Sub extraer_bultos()
@@ -267,8 +272,8 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
             While lect.Read
                 Dim orden_bulto As Integer = lect.Item("orden_bulto")
                 Dim clasificacion As String = lect.Item("clasificacion")
-                Dim origen3 As String = lect.Item("origen")
-                Dim destino3 As String = lect.Item("destino")
+                Dim origen3 As String = IIf(IsDBNull(lect.Item("origen")), "", lect.Item("origen"))
+                Dim destino3 As String = IIf(IsDBNull(lect.Item("destino")), "", lect.Item("destino"))
                 Dim peso As Integer = lect.Item("peso")
                 Dim largo As Integer = lect.Item("largo")
                 Dim alto As String = lect.Item("alto")
@@ -528,7 +533,7 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
     Private Function recuperarcostestotales(ByVal sender As Object, ByVal c As Integer)
         Dim contador2 As Integer = 0
         tabla3.Clear()
-        Dim idruta As Integer = IIf(IsDBNull(TextBox86.Text), 0, TextBox86.Text)
+        Dim idruta As Integer = IIf(TextBox86.Text = "", 0, TextBox86.Text)
         If Not cnx.isOpen Then
             cnx.abrirConexion()
         End If
@@ -594,8 +599,8 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
 
             If TypeOf Ctrl Is GroupBox Then
                 If sender.Name = "GroupBox1" Then
-                    If Ctrl.Name <> "groupbox9" Then
-                        GroupBox1.Controls.Remove(Ctrl.Parent)
+                    If Ctrl.Name <> "GroupBox9" Then
+                        GroupBox1.Controls.Remove(Ctrl)
                     End If
 
                 End If

@@ -235,6 +235,7 @@ WHERE
                 End If
                 num_porc = num_porc + 1
             Next
+            cnx.cerrarConexion()
         Catch ex As MySqlException
             MsgBox("Error numero " & ex.Number & ": " & ex.Message)
             cnx.cerrarConexion()
@@ -391,6 +392,7 @@ WHERE
                     End If
                 Next
             End If
+            cnx.cerrarConexion()
         Catch ex As MySqlException
             MsgBox("Error numero " & ex.Number & ": " & ex.Message)
             cnx.cerrarConexion()

@@ -27,18 +27,25 @@ Public Class Conexion
     End Sub
 
     ''' <summary>
-    ''' Ejecuta una consulta y devuelve el lector abierto; quien llama lo cierra.
+    ''' Ejecuta una consulta, con valores como parámetros @p0, @p1… si los hay, y devuelve el
+    ''' lector abierto; quien llama lo cierra.
     ''' </summary>
-    Public Function consulta(sql As String) As MySqlDataReader
+    Public Function consulta(sql As String, ParamArray valores() As Object) As MySqlDataReader
         Dim cmd As New MySqlCommand(sql, conexion)
+        For i = 0 To valores.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, valores(i))
+        Next
         Return cmd.ExecuteReader()
     End Function
 
     ''' <summary>
-    ''' Ejecuta una sentencia INSERT, UPDATE o DELETE.
+    ''' Ejecuta una sentencia INSERT, UPDATE o DELETE; valores, si los hay, son sus parámetros @p0, @p1…
     ''' </summary>
-    Public Sub manipuladorDatos(sql As String)
+    Public Sub manipuladorDatos(sql As String, ParamArray valores() As Object)
         Dim cmd As New MySqlCommand(sql, conexion)
+        For i = 0 To valores.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, valores(i))
+        Next
         If mytrans IsNot Nothing AndAlso mytrans.Connection IsNot Nothing Then
             cmd.Transaction = mytrans
         End If

@@ -8,9 +8,9 @@ Public Class AperturaTests
         Return c.Items.Cast(Of Object).Select(Function(i) c.GetItemText(i)).ToArray()
     End Function
 
-    Private Shared Sub Coste(revision As Integer, agencia As Integer, base As String, disponibilidad As String, suplemento As String, total As String)
+    Private Shared Sub Coste(revision As Integer, agencia As Integer, base As Decimal, disponibilidad As Decimal, suplemento As Decimal, total As Decimal)
         Insertar("prts_coste_transportistas", "id_propio", Porte, "revision", revision, "id_agencia", agencia, "precio_base", base,
-                 "disponibilidad", disponibilidad, "suplemento", suplemento, "aereo_maritimo", "0,00", "total", total)
+                 "disponibilidad", disponibilidad, "suplemento", suplemento, "aereo_maritimo", 0, "total", total)
     End Sub
 
     ' ---------------------------------------------------------------- trabajos
@@ -22,6 +22,9 @@ Public Class AperturaTests
         Insertar("asuntos", "id_asunto", 4, "asunto", "Obra Acabada", "estado_asunto_libro", "Terminado")
         Bulto(1, 1200, 30, "8")
         Bulto(2, 600, 30, "8")
+        ' Un bulto cuyo origen ya no está entre las direcciones se lista con el origen vacío.
+        Bulto(3, 900, 30, "8")
+        Valor("UPDATE prts_bultos SET origen = 9 WHERE orden_bulto = 3")
         EnVentana(
             Sub()
                 Dim v = AbrirPorte(Porte, 0, Ruta, Empleado)
@@ -33,9 +36,9 @@ Public Class AperturaTests
                 Assert.True(v.RadioButtonMaterialesDatosGenerales.Checked)
                 Assert.Equal("Agencia", v.Label46.Text)
                 Dim filas = v.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(f) Not f.IsNewRow).ToList()
-                Assert.Equal({"1|Almacén Madrid|1200|1", "2|Almacén Madrid|600|2"},
+                Assert.Equal({"1|Almacén Madrid|1200|1", "2|Almacén Madrid|600|2", "3||900|3"},
                              filas.Select(Function(f) f.Cells(1).Value & "|" & f.Cells(3).Value & "|" & f.Cells(5).Value & "|" & f.Cells(18).Value))
-                Assert.Equal("2", v.TextBox3.Text)
+                Assert.Equal("3", v.TextBox3.Text)
                 Assert.True(v.CheckBox5.Checked)
                 Assert.True(v.Button1.Enabled And v.Button3.Enabled And v.Button4.Enabled And v.Button5.Enabled)
                 Assert.Equal({"MRW", "SEUR", "NACEX", "TNT", "Transportes Norte", "Transportes Sur"}, Textos(v.ComboBox4))
@@ -47,14 +50,14 @@ Public Class AperturaTests
 
     ''' <summary>
     ''' Costes guardados: dos de la revisión 0 (Transportes Norte 5, Transportes Sur 6) y uno de la
-    ''' revisión 1, que no debe aparecer. Val lee "300,00" como 300.
+    ''' revisión 1, que no debe aparecer.
     ''' </summary>
     <Fact>
     Public Sub Trabajo2_AbrirPorteCamionConCostes()
         PorteCon("Camión", 1)
-        Coste(0, 5, "300,00", "20,00", "0,00", "320,00")
-        Coste(0, 6, "250,00", "0,00", "15,00", "265,00")
-        Coste(1, 1, "999,00", "0,00", "0,00", "999,00")
+        Coste(0, 5, 300, 20, 0, 320)
+        Coste(0, 6, 250, 0, 15, 265)
+        Coste(1, 1, 999, 0, 0, 999)
         EnVentana(
             Sub()
                 Dim v = AbrirPorte(Porte, 0, Ruta, Empleado)
@@ -102,6 +105,13 @@ Public Class AperturaTests
                 v.TextBox6.Text = "1000"
                 Assert.Equal("3.000,00", v.TextBox1.Text)
                 Assert.Equal("0,960", v.TextBox10.Text)
+                ' Un lado con decimales entra en la suma; un texto que no es número se avisa y deja
+                ' las sumas como estaban.
+                v.TextBox4.Text = "1200,5"
+                Assert.Equal("3.000,50", v.TextBox1.Text)
+                v.TextBox5.Text = "8o0"
+                Assert.Equal("3.000,50|0,960", v.TextBox1.Text & "|" & v.TextBox10.Text)
+                Assert.StartsWith("Error: ", Mensajes.Single())
             End Sub)
     End Sub
 

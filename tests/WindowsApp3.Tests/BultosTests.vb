@@ -47,9 +47,10 @@ Public Class BultosTests
                 v.RadioButtonCajaBultos.Checked = True
                 v.TextBox4.Text = "1200" : v.TextBox5.Text = "1000" : v.TextBox6.Text = "800" : v.TextBox8.Text = "30"
                 v.TextBox11.Text = "12,5" : v.TextBox53.Text = "7" : v.TextBox52.Text = "3"
+                v.TextBox9.Text = "Grúa d'obra"
                 v.Button1.PerformClick()
 
-                Assert.Equal("10|0|5|1|2|1200|1000|800|30|3000.00|0.960|Caja|Sí|No|No|Sin especificar|Sin especificar|No aplica|Correcto|No aplica|1|Materiales|12.50|7.00|3.00|Luis Gil",
+                Assert.Equal("10|0|5|1|2|1200|1000|800|30|3000.00|0.960|Caja|Sí|No|No|Grúa d'obra|Grúa d'obra|No aplica|Correcto|No aplica|1|Materiales|12.50|7.00|3.00|Luis Gil",
                              Lista("SELECT id_porte_cabecera, revision_porte, id_ruta, origen, destino, largo, alto, ancho, peso, dimensiones, volumen, tipo_bulto, apilable, fragil, documentacion, medios_carga, medios_descarga, aereo_maritimo, paletizado, tipo_contenedor, orden_bulto, clasificacion, MRW_0830pb, SEUR_0830snpal, SEUR_1000snpal, PersonaDestino FROM prts_bultos"))
                 ' Una fila de coste por caja: MRW 30, SEUR 36, NACEX 9 y TNT 16.
                 Assert.Equal("1|30;2|36;3|9;4|16", Lista("SELECT id_agencia, COUNT(*) FROM prts_coste_bulto_ag WHERE id_propio=10 AND revision=0 AND id_bulto=1 GROUP BY id_agencia ORDER BY id_agencia"))
@@ -87,6 +88,10 @@ Public Class BultosTests
                 Assert.Equal(91, CInt(Valor("SELECT COUNT(*) FROM prts_coste_bulto_ag WHERE id_bulto=2")))
                 Assert.Equal("2", v.TextBox3.Text)
                 Assert.Equal(2, v.DataGridView1.Rows.Count - 1)
+                ' Otro bulto del mismo porte no vuelve a unir ni a copiar los que ya se unieron.
+                v.Button1.PerformClick()
+                Assert.Equal("1;2;3", Lista("SELECT orden_bulto FROM prts_bultos ORDER BY id_bulto"))
+                Assert.Equal("1;2;", Lista("SELECT id_bulto FROM prts_bulto_espera ORDER BY id_bulto_espera"))
                 Assert.Empty(Mensajes)
             End Sub)
     End Sub
@@ -106,6 +111,11 @@ Public Class BultosTests
                 Dim caja = v.GroupBox1.Controls.OfType(Of GroupBox).First(Function(g) g.Top = 65).Controls.OfType(Of TextBox).First()
                 caja.Text = "40"
                 Assert.Equal("20 Obra Norte 60;65  40", Reparto(v))
+                ' Al subir la primera caja, la que pasa de 99 es la siguiente, y es la que se recorta.
+                v.Button3.PerformClick()
+                Dim cajas = v.GroupBox1.Controls.OfType(Of GroupBox).Where(Function(g) g.Top > 20).OrderBy(Function(g) g.Top).Select(Function(g) g.Controls.OfType(Of TextBox).First()).ToList()
+                cajas(0).Text = "60" : cajas(1).Text = "30" : cajas(0).Text = "80"
+                Assert.Equal("20 Obra Norte 1;65  80;110  19", Reparto(v))
                 Assert.Empty(Mensajes)
             End Sub)
     End Sub
@@ -208,7 +218,7 @@ Public Class BultosTests
                 Assert.Equal("Almacén Madrid|Almacén Coruña|Cliente Externo", String.Join("|", v.ComboBox1.Text, v.ComboBox2.Text, v.ComboBox3.Text))
                 Assert.Equal("20 Obra Norte 60;65 Obra Sur 40", Reparto(v))
                 ClicEnFila(v, 0)
-                Assert.Equal("20 Obra Norte 100|99|1000", Reparto(v) & "|" & v.TextBox11.Text & "|" & v.TextBox4.Text)
+                Assert.Equal("20 Obra Norte 100|99|0.00|1000", Reparto(v) & "|" & v.TextBox11.Text & "|" & v.TextBox66.Text & "|" & v.TextBox4.Text)
                 Assert.Empty(Mensajes)
             End Sub)
     End Sub
@@ -220,12 +230,12 @@ Public Class BultosTests
             Sub()
                 Dim v = AbrirPorte(Porte, 0, Ruta, Empleado)
                 v.ComboBox6.SelectedValue = 5
-                v.TextBox79.Text = "100" : v.TextBox78.Text = "20" : v.TextBox77.Text = "5" : v.TextBox80.Text = "125"
+                v.TextBox79.Text = "1.100,50" : v.TextBox78.Text = "20" : v.TextBox77.Text = "5" : v.TextBox80.Text = "1125,5"
                 v.Button8.PerformClick()
-                Assert.Equal("5|100,00|20,00|5,00|0,00|125,00", Lista("SELECT id_agencia, precio_base, disponibilidad, suplemento, aereo_maritimo, total FROM prts_coste_transportistas WHERE id_propio=10 AND revision=0"))
+                Assert.Equal("5|1100.50|20.00|5.00|0.00|1125.50", Lista("SELECT id_agencia, precio_base, disponibilidad, suplemento, aereo_maritimo, total FROM prts_coste_transportistas WHERE id_propio=10 AND revision=0"))
                 v.Close()
                 Dim w = AbrirPorte(Porte, 0, Ruta, Empleado)
-                Assert.Equal("Transportes Norte|100|20|5|0|125", String.Join("|", w.ComboBox6.Text, w.TextBox79.Text, w.TextBox78.Text, w.TextBox77.Text, w.TextBox76.Text, w.TextBox80.Text))
+                Assert.Equal("Transportes Norte|1100,5|20|5|0|1125,5", String.Join("|", w.ComboBox6.Text, w.TextBox79.Text, w.TextBox78.Text, w.TextBox77.Text, w.TextBox76.Text, w.TextBox80.Text))
                 Assert.Empty(Mensajes)
             End Sub)
     End Sub
@@ -233,15 +243,15 @@ Public Class BultosTests
     <Fact>
     Public Sub CosteTransportistaExistenteSeActualiza()
         PorteCon("Camión", 1)
-        Insertar("prts_coste_transportistas", "id_propio", Porte, "revision", 0, "id_agencia", 5, "precio_base", "100,00", "disponibilidad", "0,00", "suplemento", "0,00", "aereo_maritimo", "0,00", "total", "100,00")
-        Insertar("prts_coste_transportistas", "id_propio", Porte, "revision", 1, "id_agencia", 5, "precio_base", "1,00", "disponibilidad", "0,00", "suplemento", "0,00", "aereo_maritimo", "0,00", "total", "1,00")
+        Insertar("prts_coste_transportistas", "id_propio", Porte, "revision", 0, "id_agencia", 5, "precio_base", 100, "disponibilidad", 0, "suplemento", 0, "aereo_maritimo", 0, "total", 100)
+        Insertar("prts_coste_transportistas", "id_propio", Porte, "revision", 1, "id_agencia", 5, "precio_base", 1, "disponibilidad", 0, "suplemento", 0, "aereo_maritimo", 0, "total", 1)
         EnVentana(
             Sub()
                 Dim v = AbrirPorte(Porte, 0, Ruta, Empleado)
                 Assert.Equal("Transportes Norte", v.ComboBox6.Text)
                 v.TextBox79.Text = "180" : v.TextBox80.Text = "180"
                 v.Button8.PerformClick()
-                Assert.Equal("0|5|180,00|180,00;1|5|1,00|1,00", Lista("SELECT revision, id_agencia, precio_base, total FROM prts_coste_transportistas ORDER BY revision"))
+                Assert.Equal("0|5|180.00|180.00;1|5|1.00|1.00", Lista("SELECT revision, id_agencia, precio_base, total FROM prts_coste_transportistas ORDER BY revision"))
             End Sub)
     End Sub
 
@@ -277,8 +287,8 @@ Public Class BultosTests
     ''' ('SI'), Cancelar nada; con un dato vacío se rechaza sin preguntar.
     ''' </summary>
     <Theory>
-    <InlineData("Yes", "30", "1|2|300|200|100|30|600|Caja|Sí|No|7|8|2|2026-12-16|NO|Materiales|Grúa|Grúa", "Este paquete sera incluido dentro de otro bulto")>
-    <InlineData("No", "30", "1|2|300|200|100|30|600|Caja|Sí|No|7|8|2|2026-12-16|SI|Materiales|Grúa|Grúa", "Este paquete será enviado como un bulto independiente")>
+    <InlineData("Yes", "30", "1|2|300|200|100|30|600|Caja|Sí|No|7|8|2|2026-12-16|30.25|NO|Materiales|Grúa|Grúa", "Este paquete sera incluido dentro de otro bulto")>
+    <InlineData("No", "30", "1|2|300|200|100|30|600|Caja|Sí|No|7|8|2|2026-12-16|30.25|SI|Materiales|Grúa|Grúa", "Este paquete será enviado como un bulto independiente")>
     <InlineData("Cancel", "30", "", "El bulto no se ha generado")>
     <InlineData("Yes", "", "", "Revise los datos, hay datos necesarios sin rellenar")>
     Public Sub BultoALaListaDeEspera(respuesta As String, peso As String, esperado As String, aviso As String)
@@ -295,9 +305,11 @@ Public Class BultosTests
                 v.RadioButtonCajaBultos.Checked = True
                 v.RadioButtonMaterialesDatosGenerales.Checked = True
                 v.DateTimePicker1.Value = New DateTime(2026, 12, 16)
+                ' El coste estimado es el menor de los precios que hay: el de MRW falta.
+                v.TextBox37.Text = "" : v.TextBox42.Text = "45,5" : v.TextBox107.Text = "30,25" : v.TextBox111.Text = "40"
                 Responder(respuesta)
                 v.Button16.PerformClick()
-                Assert.Equal(esperado, Lista("SELECT origen, destino, largo, alto, ancho, peso, dimensiones, tipo_bulto, apilable, fragil, persona_contacto_origen, persona_contacto_destino, asunto, DATE_FORMAT(fecha_entrega, '%Y-%m-%d'), bulto_independiente, clasificacion, medios_carga, medios_descarga FROM prts_bulto_espera"))
+                Assert.Equal(esperado, Lista("SELECT origen, destino, largo, alto, ancho, peso, dimensiones, tipo_bulto, apilable, fragil, persona_contacto_origen, persona_contacto_destino, asunto, DATE_FORMAT(fecha_entrega, '%Y-%m-%d'), coste_estimado, bulto_independiente, clasificacion, medios_carga, medios_descarga FROM prts_bulto_espera"))
                 Assert.Equal(aviso, Mensajes.Last())
             End Sub)
     End Sub

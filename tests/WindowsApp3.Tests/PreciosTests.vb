@@ -101,6 +101,9 @@ Public Class PreciosTests
                 Dim cajas = {v.TextBox53, v.TextBox52, v.TextBox51, v.TextBox49}
                 v.CheckBox3.Checked = True
                 Iguales("A", "49,00", cajas)
+                ' El bulto añadido guarda la opción marcada.
+                v.Button1.PerformClick()
+                Assert.Equal("No paletizado A", Valor("SELECT paletizado FROM prts_bultos"))
                 v.CheckBox4.Checked = True
                 Assert.False(v.CheckBox3.Checked, "B desmarca A")
                 Iguales("B", "99,00", cajas)
@@ -276,7 +279,8 @@ Public Class PreciosTests
         For Each f In {(10, 9D, ""), (15, 10D, ""), (40, 14D, ""), (5, 1.2D, "adicional")}
             Tarifa("NACEX", "10:00", f.Item1, f.Item2, "N2", adicional:=If(f.Item3 = "", Nothing, f.Item3))
         Next
-        Dim casos = {{"12", "9"}, {"13", "10"}, {"40", "14"}, {"43", "15,2"}, {"57", "17,6"}}
+        ' Un peso con decimales se lleva al múltiplo de 5 más cercano: 42,5 kg como 45.
+        Dim casos = {{"12", "9"}, {"13", "10"}, {"40", "14"}, {"43", "15,2"}, {"57", "17,6"}, {"42,5", "15,2"}}
         Recorrer(casos,
             Sub(v, i)
                 Pesar(v, casos(i, 0))
@@ -287,13 +291,15 @@ Public Class PreciosTests
     <Fact>
     Public Sub CargosSEURPorZona()
         Base()
+        ' La zona es la del origen del porte (28), no la de otro origen hacia la misma provincia.
+        Insertar("prts_zonas_envio", "origen", 15, "provincia", "A Coruña", "cod_provincia", 15, "tipo_mrw", "MRW1", "tipo_seur", "PROVINCIAL", "tipo_nacex", "N1", "tipo_tnt", "T1")
         ' zona, peso -> fijo 08:30, 10:00, 13:30 y su combustible (5 % del fijo: sin tarifa la base es 0); 19:00 sin fijo
         Dim casos = {{"MODULO CORTO", "150", "24,92", "8,66", "6,00", "1,25", "0,43", "0,30"}, {"MODULO MEDIO", "150", "28,52", "10,32", "7,69", "1,43", "0,52", "0,38"},
                      {"MODULO LARGO", "150", "29,58", "11,63", "8,82", "1,48", "0,58", "0,44"}, {"MODULO LARGO", "100", "0,00", "0,00", "0,00", "0,00", "0,00", "0,00"},
                      {"PROVINCIAL", "150", "0,00", "0,00", "0,00", "0,00", "0,00", "0,00"}}
         Recorrer(casos,
             Sub(v, i)
-                Valor("UPDATE prts_zonas_envio SET tipo_seur=@p0", casos(i, 0))
+                Valor("UPDATE prts_zonas_envio SET tipo_seur=@p0 WHERE origen=28", casos(i, 0))
                 Pesar(v, casos(i, 1))
                 Ver(casos(i, 0) & " " & casos(i, 1) & " kg", v.TextBox68, casos(i, 2), v.TextBox67, casos(i, 3), v.TextBox66, casos(i, 4), v.TextBox64, "0,00",
                     v.TextBox85, casos(i, 5), v.TextBox84, casos(i, 6), v.TextBox83, casos(i, 7), v.TextBox82, "0,00")

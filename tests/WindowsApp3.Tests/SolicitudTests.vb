@@ -106,7 +106,8 @@ Public Class SolicitudTests
 
     ''' <summary>
     ''' Camión en estado 2, revisión 1, abierto por el empleado 8: el servicio queda en 19:00, el
-    ''' estado pasa a 4 con el empleado 8 y el asunto del aviso lleva "Rev. 1.".
+    ''' estado pasa a 4 con el empleado 8 y el asunto del aviso lleva "Rev. 1.". La solicitante no
+    ''' tiene correo: el aviso va a los demás.
     ''' </summary>
     <Fact>
     Public Sub SolicitarRevisionEnEstado2()
@@ -115,6 +116,7 @@ Public Class SolicitudTests
         Valor("UPDATE prts_datos_porte SET revision_porte = 1")
         Insertar("prts_coste_transportistas", "id_propio", Porte, "revision", 1, "id_agencia", 5, "precio_base", 300, "disponibilidad", 0, "suplemento", 0, "aereo_maritimo", 0, "total", 300)
         Bulto(1, 400, 5, "Luis Gil", 1)
+        Valor("UPDATE empleados SET id_email = NULL WHERE cod_empleado = 7")
         Vaciar(Buzon)
         EnVentana(
             Sub()
@@ -126,7 +128,7 @@ Public Class SolicitudTests
         Assert.Equal({"Transportes Norte", "19:00"}, {entrega(0), entrega(1)})
         Assert.Equal("2,0,7,0 | 4,1,8,1", Estados())
         Dim correo = CorreoLlegado()
-        Assert.Equal(Destinos, Cabecera(correo, "To"))
+        Assert.Equal(Destinos.Replace("ana@transportes.example, ", ""), Cabecera(correo, "To"))
         Assert.Equal("Rev. 1. PORTE: Obra Norte (Solicitado) Madrid a Coruña", Cabecera(correo, "Subject"))
         Assert.Empty(Adjuntos(correo))
     End Sub
@@ -166,6 +168,32 @@ Public Class SolicitudTests
     End Sub
 
     ''' <summary>
+    ''' Si el aviso no sale (su adjunto ya no está en el servidor), se muestra el error y la ventana no
+    ''' se cierra como si se hubiera enviado.
+    ''' </summary>
+    <Fact>
+    Public Sub SolicitarConAvisoFallidoNoCierra()
+        PorteCon("Agencia", 1)
+        Bulto(1, 400, 5, "Luis Gil")
+        Insertar("uploads", "id_upload", 58, "nombre_fichero", "perdido", "extension", "pdf")
+        Insertar("prts_uploads_portes", "id_upload", 58, "id_propio", Porte)
+        Vaciar(Subidas)
+        Vaciar(Buzon)
+        Dim abierta As Boolean
+        EnVentana(
+            Sub()
+                Dim v = AbrirPorte(Porte, 0, Ruta, Empleado)
+                v.ComboBox4.Text = "NACEX"
+                v.ComboBox5.Text = "10:00"
+                v.Button4.PerformClick()
+                abierta = Not v.IsDisposed
+            End Sub)
+        Assert.True(abierta)
+        Assert.Contains(Mensajes, Function(m) m.StartsWith("Error numero ") AndAlso m.EndsWith("No such file"))
+        Assert.Empty(IO.Directory.GetFiles(Buzon))
+    End Sub
+
+    ''' <summary>
     ''' Se eligen tres ficheros a la vez, se quita uno y se suben los otros dos: cada uno queda en el
     ''' servidor como ID.extensión y en uploads y prts_uploads_portes.
     ''' </summary>
@@ -200,8 +228,8 @@ Public Class SolicitudTests
     End Sub
 
     ''' <summary>
-    ''' Si un fichero listado ya no está al subir, la transacción se deshace: tampoco quedan las filas
-    ''' del fichero que sí se subió antes.
+    ''' Si un fichero listado ya no está al subir, se avisa y la transacción se deshace: tampoco quedan
+    ''' las filas ni el fichero del que sí se subió antes.
     ''' </summary>
     <Fact>
     Public Sub SubirConFicheroDesaparecidoDeshaceFilas()
@@ -217,7 +245,10 @@ Public Class SolicitudTests
                 IO.File.Delete(Locales & "factura.txt")
                 v.ButtonSubir.PerformClick()
             End Sub)
-        Assert.Equal({Subidos}, Mensajes)
+        Assert.Equal(2, Mensajes.Count)
+        Assert.Equal(Subidos, Mensajes(0))
+        Assert.Contains("factura.txt", Mensajes(1))
+        Assert.Empty(IO.Directory.GetFiles(Subidas))
         Assert.Equal(0L, Valor("SELECT COUNT(*) FROM uploads"))
         Assert.Equal(0L, Valor("SELECT COUNT(*) FROM prts_uploads_portes"))
     End Sub
