@@ -53,18 +53,11 @@ Partial Public Class Bultos
         ' The lowest of the filled cost fields, read in the current culture; an empty field is
         ' skipped. The search starts from 100000, so if no field is below that value, 100000
         ' becomes the estimated cost.
-        If TextBox37.Text <> "" AndAlso FormatNumber(CDbl(TextBox37.Text), 2) < valor_minimo Then
-            valor_minimo = FormatNumber(CDbl(TextBox37.Text), 2)
-        End If
-        If TextBox42.Text <> "" AndAlso FormatNumber(CDbl(TextBox42.Text), 2) < valor_minimo Then
-            valor_minimo = FormatNumber(CDbl(TextBox42.Text), 2)
-        End If
-        If TextBox107.Text <> "" AndAlso FormatNumber(CDbl(TextBox107.Text), 2) < valor_minimo Then
-            valor_minimo = FormatNumber(CDbl(TextBox107.Text), 2)
-        End If
-        If TextBox111.Text <> "" AndAlso FormatNumber(CDbl(TextBox111.Text), 2) < valor_minimo Then
-            valor_minimo = FormatNumber(CDbl(TextBox111.Text), 2)
-        End If
+        For Each caja_coste In {TextBox37, TextBox42, TextBox107, TextBox111}
+            If caja_coste.Text <> "" AndAlso FormatNumber(CDbl(caja_coste.Text), 2) < valor_minimo Then
+                valor_minimo = FormatNumber(CDbl(caja_coste.Text), 2)
+            End If
+        Next
 
         Dim costeestimado As Double = valor_minimo
 

@@ -74,15 +74,10 @@ Public Class SolicitudTests
         reloj.Stop()
     End Sub
 
-    <Fact>
-    Public Sub SolicitarPorteAgencia()
-        PorteCon("Agencia", 1)
-        Bulto(1, 400, 5, "Luis Gil")
-        Insertar("uploads", "id_upload", 57, "nombre_fichero", "albaran", "extension", "pdf")
-        Insertar("prts_uploads_portes", "id_upload", 57, "id_propio", Porte)
-        Vaciar(Subidas)
-        IO.File.WriteAllText(Subidas & "57.pdf", "contenido del albarán")
-        Vaciar(Buzon)
+    ''' <summary>
+    ''' Abre el porte, elige NACEX 10:00 y pulsa Solicitar; devuelve si la ventana se cerró.
+    ''' </summary>
+    Private Function SolicitarNacex() As Boolean
         Dim cerrada As Boolean
         EnVentana(
             Sub()
@@ -92,7 +87,19 @@ Public Class SolicitudTests
                 v.Button4.PerformClick()
                 cerrada = v.IsDisposed
             End Sub)
-        Assert.True(cerrada)
+        Return cerrada
+    End Function
+
+    <Fact>
+    Public Sub SolicitarPorteAgencia()
+        PorteCon("Agencia", 1)
+        Bulto(1, 400, 5, "Luis Gil")
+        Insertar("uploads", "id_upload", 57, "nombre_fichero", "albaran", "extension", "pdf")
+        Insertar("prts_uploads_portes", "id_upload", 57, "id_propio", Porte)
+        Vaciar(Subidas)
+        IO.File.WriteAllText(Subidas & "57.pdf", "contenido del albarán")
+        Vaciar(Buzon)
+        Assert.True(SolicitarNacex())
         Dim entrega = Filas("SELECT entrega_agencia, entrega_servicio FROM prts_datos_porte").Rows(0)
         Assert.Equal({"NACEX", "10:00"}, {entrega(0), entrega(1)})
         ' El estado 1 se cierra y se abre el 2 con el empleado del inicio, en el mismo instante.
@@ -179,16 +186,7 @@ Public Class SolicitudTests
         Insertar("prts_uploads_portes", "id_upload", 58, "id_propio", Porte)
         Vaciar(Subidas)
         Vaciar(Buzon)
-        Dim abierta As Boolean
-        EnVentana(
-            Sub()
-                Dim v = AbrirPorte(Porte, 0, Ruta, Empleado)
-                v.ComboBox4.Text = "NACEX"
-                v.ComboBox5.Text = "10:00"
-                v.Button4.PerformClick()
-                abierta = Not v.IsDisposed
-            End Sub)
-        Assert.True(abierta)
+        Assert.False(SolicitarNacex())
         Assert.Contains(Mensajes, Function(m) m.StartsWith("Error numero ") AndAlso m.EndsWith("No such file"))
         Assert.Empty(IO.Directory.GetFiles(Buzon))
     End Sub
