@@ -24,7 +24,6 @@ Partial Public Class Bultos
         Dim htmlemail As String = Nothing
         Dim Origendelegacion As String
         Dim Destinodelegacion As String
-        Dim emaildestino As String
 
         Try
             If Not cnx.isOpen Then
@@ -254,8 +253,6 @@ GROUP BY
 
             Next
 
-
-            Dim contacto As String = Nothing
 
             'Limpiamos las tablas que lleva por defecto y que son compartidas con otras funciones.
 

@@ -121,8 +121,6 @@ Partial Public Class Bultos
         Dim repeticion As Integer = 150
 
         For Each row In dt.Rows
-            repeticion = repeticion
-
             Dim id_agencia As String, precio_base As String, disponibilidad As String, suplemento As String, aereo_maritimo As String, total As String
 
             id_agencia = Val(row("id_agencia"))
@@ -275,8 +273,6 @@ Partial Public Class Bultos
 
         Dim myInput2 As Integer
         myInput2 = Convert.ToInt32(Val(InputBox("Introduce el peso del palet", "Peso Palet")))
-        Dim frm As New Form
-        frm.Name = myInput2
         If myInput2 = 0 Then
             MsgBox("valor no permitido")
         Else
@@ -309,8 +305,6 @@ Partial Public Class Bultos
     Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click 'Carga Camion
         Dim myInput As Integer
         myInput = Convert.ToInt32(Val(InputBox("Elige entre camión completo sin definir bultos (1) o bultos sueltos (0)", "Carga Camión", "")))
-        Dim frm As New Form
-        frm.Name = myInput
         If myInput = 1 Then
             TextBox4.Text = "6000"
             TextBox5.Text = "2600"
@@ -324,8 +318,6 @@ Partial Public Class Bultos
         ElseIf myInput = 0 Then
             Dim myInput2 As Integer
             myInput2 = Convert.ToInt32(Val(InputBox("Introduce los bultos a añadir", "Carga Camión")))
-            Dim frm2 As New Form
-            frm2.Name = myInput2
             If myInput2 = 0 Then
                 MsgBox("valor no permitido")
             Else
@@ -343,8 +335,6 @@ Partial Public Class Bultos
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click 'Carga Camion 2
         Dim myInput As Integer
         myInput = Convert.ToInt32(Val(InputBox("Elige entre camión completo sin definir bultos (1) o bultos sueltos (0)", "Carga Camión", "")))
-        Dim frm As New Form
-        frm.Name = myInput
         If myInput = 1 Then
             TextBox4.Text = "12000"
             TextBox5.Text = "2600"
@@ -358,8 +348,6 @@ Partial Public Class Bultos
         ElseIf myInput = 0 Then
             Dim myInput2 As Integer
             myInput2 = Convert.ToInt32(Val(InputBox("Introduce los bultos a añadir", "Carga Camión")))
-            Dim frm2 As New Form
-            frm2.Name = myInput2
             If myInput2 = 0 Then
                 MsgBox("valor no permitido")
             Else
@@ -400,8 +388,6 @@ Partial Public Class Bultos
 
         Dim myInput As Integer
         myInput = Convert.ToInt32(Val(InputBox("Introduce los bultos a añadir", "Contenedor + Bultos")))
-        Dim frm As New Form
-        frm.Name = myInput
         If myInput = 0 Then
             MsgBox("valor no permitido")
         Else
@@ -450,7 +436,6 @@ Partial Public Class Bultos
                     'from the items passed by in the list by using Listbox1.items.remove(Listbox.selectedindex + 1).
                     Exit For
                 Next
-                i = i
             Else
                 i = i + 1
             End If

@@ -16,7 +16,6 @@ Partial Public Class Bultos
             If Double.Parse(TextBox1.Text) > 1000.0 Then
 
 
-                Dim servicio As String = "NACEX"
                 Dim tarifa As String = "SOLVIREL"
                 Dim precios10 As Double
                 Dim precios12 As Double

@@ -14,7 +14,6 @@ Partial Public Class Bultos
                 cnx.abrirConexion()
             End If
 
-            Dim nuevo_orbulto As Integer = Val(TextBox3.Text) + 1
             Dim ComboBoxOpcionesRecogidasCentralRecogida = GroupBox4.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
             Dim ComboBoxOpcionesRecogidasCentralLab = GroupBox5.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
             Dim ComboBoxOpcionesRecogidasListaEsperaBultosLab = GroupBox10.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)

@@ -243,7 +243,6 @@ Partial Public Class Bultos
 
             DataGridView1.Rows.Clear()
             Dim id_porte_cabecera2 As String = TextBox45.Text
-            Dim revision2 As String = TextBox46.Text
             Dim consultabultos As String = "SELECT 
 bl.id_bulto,
 bl.clasificacion,
@@ -490,7 +489,6 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
     ''' column index c. c is passed ByVal, so the caller's value is untouched.
     ''' </summary>
     Private Function recuperarcostes(ByVal sender As Object, ByVal c As Integer)
-        Dim contador2 As Integer = 0
         tabla3.Clear()
 
         If Not cnx.isOpen Then
@@ -531,7 +529,6 @@ WHERE bl.id_porte_cabecera = " & CLng(id_porte_cabecera2)
     ''' package of the route in TextBox86. With no packages, each cell shows 0.
     ''' </summary>
     Private Function recuperarcostestotales(ByVal sender As Object, ByVal c As Integer)
-        Dim contador2 As Integer = 0
         tabla3.Clear()
         Dim idruta As Integer = IIf(TextBox86.Text = "", 0, TextBox86.Text)
         If Not cnx.isOpen Then

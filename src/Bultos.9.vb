@@ -178,7 +178,6 @@ WHERE
             For Each contenedor As Control In GroupBox1.Controls
                 If ( _
                  TypeOf (contenedor) Is GroupBox) Then
-                    Dim contenedor2 As GroupBox = contenedor
                     If contenedor.Name <> "GroupBox9" Then
                         For Each boton As Control In contenedor.Controls
                             If TypeOf (boton) Is Button Then
@@ -199,7 +198,6 @@ WHERE
             Dim da5 As MySqlDataAdapter
             da5 = New MySqlDataAdapter(SELECT4, cnx.conexion)
             da5.Fill(tabla4)
-            Dim num As Integer = 0
             ' Starts at 1 because one row container already exists, so N rows need N-1 new ones.
             For i = 1 To tabla4.Rows.Count - 1
                 Call crearGroupBox()
@@ -278,7 +276,6 @@ WHERE
             da6 = New MySqlDataAdapter(SELECT7, cnx.conexion)
             da6.SelectCommand.Parameters.AddWithValue("@id_ruta", Me.TextBox86.Text)
             da6.Fill(tabla5)
-            Dim num As Integer = 0
             For i = 1 To tabla5.Rows.Count - 1
                 Call crearGroupBox()
             Next
