@@ -66,7 +66,7 @@ Partial Public Class Bultos
                 lect.Close()
             End If
         Catch ex As MySqlException
-            MsgBox("Error numero " & CStr(ex.Number) & ": " & ex.Message)
+            MsgBox("Error numero " & ex.Number & ": " & ex.Message)
             cnx.cerrarConexion()
         Catch ex As Exception
             MsgBox("Error: " & ex.Message)
@@ -195,7 +195,7 @@ Partial Public Class Bultos
                 End If
             End If
         Catch ex As MySqlException
-            MsgBox("Error numero " & CStr(ex.Number) & ": " & ex.Message)
+            MsgBox("Error numero " & ex.Number & ": " & ex.Message)
             cnx.cerrarConexion()
         Catch ex As Exception
             MsgBox("Error: " & ex.Message)
@@ -315,7 +315,7 @@ WHERE
             End If
             cnx.cerrarConexion()
         Catch ex As MySqlException
-            MsgBox("Error numero " & CStr(ex.Number) & ": " & ex.Message)
+            MsgBox("Error numero " & ex.Number & ": " & ex.Message)
             cnx.cerrarConexion()
         Catch ex As Exception
             MsgBox("Error: " & ex.Message)

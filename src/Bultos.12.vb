@@ -238,11 +238,11 @@ Partial Public Class Bultos
 
     Private Sub calcularpreciokm()
         If Label46.Text = "Camión" Then
-            TextBox105.Text = FormatNumber((Double.Parse(Double.Parse(IIf(TextBox104.Text = "", 0, TextBox104.Text)) * 0.9)), 2)
+            TextBox105.Text = FormatNumber(Double.Parse(IIf(TextBox104.Text = "", 0, TextBox104.Text)) * 0.9, 2)
         ElseIf Label46.Text = "Portacontenedor" Then
-            TextBox105.Text = FormatNumber((Double.Parse(Double.Parse(IIf(TextBox104.Text = "", 0, TextBox104.Text)) * 1.1)), 2)
+            TextBox105.Text = FormatNumber(Double.Parse(IIf(TextBox104.Text = "", 0, TextBox104.Text)) * 1.1, 2)
         ElseIf Label46.Text = "Furgón" Then
-            TextBox105.Text = FormatNumber((Double.Parse(Double.Parse(IIf(TextBox104.Text = "", 0, TextBox104.Text)) * 0.5)), 2)
+            TextBox105.Text = FormatNumber(Double.Parse(IIf(TextBox104.Text = "", 0, TextBox104.Text)) * 0.5, 2)
         End If
     End Sub
 

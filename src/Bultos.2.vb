@@ -601,11 +601,11 @@ FROM
             ' Each side is empty or a number in the current culture, decimals included; other text
             ' is reported and leaves both sums as they were. 1200 + 800 + 1000 shows as 3000 with
             ' two decimals.
-            TextBox1.Text = FormatNumber(Double.Parse(Double.Parse(IIf(TextBox4.Text = "", 0, TextBox4.Text)) + Double.Parse(IIf(TextBox5.Text = "", 0, TextBox5.Text)) + Double.Parse(IIf(TextBox6.Text = "", 0, TextBox6.Text))), 2)
+            TextBox1.Text = FormatNumber(Double.Parse(IIf(TextBox4.Text = "", 0, TextBox4.Text)) + Double.Parse(IIf(TextBox5.Text = "", 0, TextBox5.Text)) + Double.Parse(IIf(TextBox6.Text = "", 0, TextBox6.Text)), 2)
             ' Each side is divided by 1000 before multiplying, so entries in millimetres give cubic
             ' metres. For example, 1200, 800 and 1000 give 1.2 × 0.8 × 1.0 = 0.960, shown to three
             ' decimals.
-            TextBox10.Text = FormatNumber(Double.Parse(Double.Parse(IIf(TextBox4.Text = "", 0, TextBox4.Text) / 1000) * Double.Parse(IIf(TextBox5.Text = "", 0, TextBox5.Text) / 1000) * Double.Parse(IIf(TextBox6.Text = "", 0, TextBox6.Text) / 1000)), 3)
+            TextBox10.Text = FormatNumber((IIf(TextBox4.Text = "", 0, TextBox4.Text) / 1000) * (IIf(TextBox5.Text = "", 0, TextBox5.Text) / 1000) * (IIf(TextBox6.Text = "", 0, TextBox6.Text) / 1000), 3)
         Catch ex As Exception
             MsgBox("Error: " & ex.Message)
         End Try

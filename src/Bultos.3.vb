@@ -164,7 +164,7 @@ WHERE ze.provincia= '" & MySqlHelper.EscapeString(If(provincia, "")) & "' AND ze
             End While
             lect.Close()
             Dim consultaadicional As String
-            consultaadicional = "SELECT precio FROM prts_preciario WHERE agencia='MRW' and tarifa='" & tarifa & "' and servicio='" & servicio & "' and adicional='adicional' and  peso=" & 5
+            consultaadicional = "SELECT precio FROM prts_preciario WHERE agencia='MRW' and tarifa='" & tarifa & "' and servicio='" & servicio & "' and adicional='adicional' and  peso=5"
             lect = cnx.consulta(consultaadicional)
             While lect.Read()
                 precioadicional = lect("precio") * adicionalpeso
@@ -286,7 +286,7 @@ WHERE ze.provincia= '" & MySqlHelper.EscapeString(If(provincia, "")) & "' AND ze
             End While
             lect.Close()
             Dim consultaadicional As String
-            consultaadicional = "SELECT precio FROM prts_preciario WHERE agencia='SEUR' and tarifa='" & tarifa & "' and servicio='" & servicio & "' and adicional='adicional' and  peso=" & 1 & " and zona='" & tipoSEUR & "'"
+            consultaadicional = "SELECT precio FROM prts_preciario WHERE agencia='SEUR' and tarifa='" & tarifa & "' and servicio='" & servicio & "' and adicional='adicional' and  peso=1 and zona='" & tipoSEUR & "'"
             lect = cnx.consulta(consultaadicional)
             While lect.Read()
                 precioadicional = lect("precio") * adicionalpeso
@@ -334,7 +334,7 @@ WHERE ze.provincia= '" & MySqlHelper.EscapeString(If(provincia, "")) & "' AND ze
             Next
             ' Fuel is 5% of the column total. For example, base 10 plus surcharge 9 gives 19 ×
             ' 0.05 = 0.95.
-            sender.Text = FormatNumber(Double.Parse(sender.Text * 0.05), 2)
+            sender.Text = FormatNumber(sender.Text * 0.05, 2)
         Catch ex As MySqlException
             MsgBox("Error numero " & ex.Number & ": " & ex.Message)
             cnx.cerrarConexion()

@@ -312,7 +312,7 @@ WHERE de.id_direccionDelegacion= " & ComboBox2.SelectedValue
             Dim consulta_adicional As String
             ' The per-step rate is the row with peso 5 that is flagged adicional, multiplied by
             ' the number of 5 kg steps above 40.
-            consulta_adicional = "SELECT precio FROM prts_preciario WHERE agencia= '" & MySqlHelper.EscapeString(agencia) & "' and tarifa='" & MySqlHelper.EscapeString(tarifa) & "' and servicio='" & MySqlHelper.EscapeString(servicio) & "' and adicional='adicional' and  peso=" & 5 & " and zona='" & MySqlHelper.EscapeString(zona_envio_nacex) & "'"
+            consulta_adicional = "SELECT precio FROM prts_preciario WHERE agencia= '" & MySqlHelper.EscapeString(agencia) & "' and tarifa='" & MySqlHelper.EscapeString(tarifa) & "' and servicio='" & MySqlHelper.EscapeString(servicio) & "' and adicional='adicional' and  peso=5 and zona='" & MySqlHelper.EscapeString(zona_envio_nacex) & "'"
             lect = cnx.consulta(consulta_adicional)
             While lect.Read
                 precio_adcional = lect("precio") * peso_adicional

@@ -133,7 +133,7 @@ Partial Public Class Bultos
                     preciobase = lect("precio")
                 End While
                 lect.Close()
-                Dim sentenciasuper As String = "SELECT precio FROM prts_preciario WHERE agencia= @agencia and tarifa= @tarifa and denominacion= 'DOMESTIC EXPRESS' and servicio='19:00' and adicional= 'ADICIONAL' and  peso=" + CType(50, String) + " and zona=@zona"
+                Dim sentenciasuper As String = "SELECT precio FROM prts_preciario WHERE agencia= @agencia and tarifa= @tarifa and denominacion= 'DOMESTIC EXPRESS' and servicio='19:00' and adicional= 'ADICIONAL' and  peso=50 and zona=@zona"
                 Dim cmdSuper As New MySqlCommand(sentenciasuper, cnx.conexion)
                 cmdSuper.Parameters.AddWithValue("@agencia", tarifaTNT)
                 cmdSuper.Parameters.AddWithValue("@tarifa", clienteTNT)
@@ -160,7 +160,7 @@ Partial Public Class Bultos
                     preciobase = lect("precio")
                 End While
                 lect.Close()
-                Dim sentenciardm As String = "SELECT precio FROM prts_preciario WHERE  agencia= @agencia and tarifa= @tarifa and denominacion<> 'DOMESTIC EXPRESS' and servicio=@servicio and adicional= 'ADICIONAL' and  peso=" + CType(10, String) + " and zona=@zona"
+                Dim sentenciardm As String = "SELECT precio FROM prts_preciario WHERE  agencia= @agencia and tarifa= @tarifa and denominacion<> 'DOMESTIC EXPRESS' and servicio=@servicio and adicional= 'ADICIONAL' and  peso=10 and zona=@zona"
                 Dim cmdRdm As New MySqlCommand(sentenciardm, cnx.conexion)
                 cmdRdm.Parameters.AddWithValue("@agencia", tarifaTNT)
                 cmdRdm.Parameters.AddWithValue("@tarifa", clienteTNT)

@@ -150,7 +150,7 @@ WHERE r.id_ruta= " & Val(TextBox86.Text) & " AND cp.revision_porte = @revision"
                     ' The running total is capped at 99, so TextBox2 always keeps at least 1. With
                     ' boxes of 60 and 50, the second becomes 99 - 60 = 39 and TextBox2 shows 1.
                     If (t_porcent + v_porcent > 99) Then 'Miramos que el oficial sea 100 y sino ponemos en la ultima caja los puntos que quedan para llegar a 100
-                        v_porcent = Val(99 - t_porcent)
+                        v_porcent = 99 - t_porcent
                         ' The clamped value goes into the box being read, the one that passes 99.
                         caja_porcent.Text = v_porcent
                     End If
