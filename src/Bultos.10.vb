@@ -293,18 +293,18 @@ WHERE
                     ' Close the open state before inserting the next one: the new row has
                     ' fecha_fin NULL, so running the INSERT first would make the UPDATE close it
                     ' too. The shipment is meant to keep exactly one open state row.
-                    Dim actialzarestado As String = "UPDATE prts_estados_porte SET fecha_fin='" & fechahora & "' WHERE id_propio= " & enteroSql(TextBox45.Text) & " and fecha_fin is null"
+                    Dim actualizarestado As String = "UPDATE prts_estados_porte SET fecha_fin='" & fechahora & "' WHERE id_propio= " & enteroSql(TextBox45.Text) & " and fecha_fin is null"
                     Dim actualizarestado2 As String = "INSERT INTO prts_estados_porte (id_propio, id_tipo_estado, fecha_inicio, revision, cod_empleado) VALUES(" & enteroSql(TextBox45.Text) & ", 2, '" & fechahora & "', '" & enteroSql(TextBox46.Text) & "', " & empleado & ")"
-                    cnx.manipuladorDatos(actialzarestado)
+                    cnx.manipuladorDatos(actualizarestado)
                     cnx.manipuladorDatos(actualizarestado2)
                     mandar_email_solicitado()
                 ElseIf estado = 2 Then
                     If Not cnx.isOpen Then
                         cnx.abrirConexion()
                     End If
-                    Dim actialzarestado As String = "UPDATE prts_estados_porte SET fecha_fin='" & fechahora & "' WHERE id_propio= " & enteroSql(TextBox45.Text) & " and fecha_fin is null"
+                    Dim actualizarestado As String = "UPDATE prts_estados_porte SET fecha_fin='" & fechahora & "' WHERE id_propio= " & enteroSql(TextBox45.Text) & " and fecha_fin is null"
                     Dim actualizarestado2 As String = "INSERT INTO prts_estados_porte (id_propio, id_tipo_estado, fecha_inicio, revision, cod_empleado) VALUES(" & enteroSql(TextBox45.Text) & ", 4, '" & fechahora & "', '" & enteroSql(TextBox46.Text) & "', " & empleado & ")"
-                    cnx.manipuladorDatos(actialzarestado)
+                    cnx.manipuladorDatos(actualizarestado)
                     cnx.manipuladorDatos(actualizarestado2)
                     mandar_email_solicitado()
                 ElseIf estado = 4 Then

@@ -45,8 +45,8 @@ Partial Public Class Bultos
 
         Dim fecha_recogida As DateTime = DateTimePicker1.Value
 
-        Dim persona_contacto_origen As String = ComboBox3.SelectedValue
-        Dim persona_contacto_destino As String = ComboBoxAsuntoDatosGenerales.SelectedValue
+        Dim persona_contacto_destino As String = ComboBox3.SelectedValue
+        Dim id_asunto As String = ComboBoxAsuntoDatosGenerales.SelectedValue
 
         Dim valor_minimo As Double = 100000
 
@@ -87,13 +87,13 @@ Partial Public Class Bultos
                 ' Here bulto_independiente is 'NO' because the parcel goes inside another package;
                 ' the other branch stores 'SI'. STR_TO_DATE parses day/month/year, so the current
                 ' culture's short date format must be in that order.
-                Dim query_incluir_bulto_porte_referencia As String = "INSERT INTO prts_bulto_espera (origen, destino, largo, alto, ancho, peso, dimensiones, volumen, tipo_bulto, apilable, fragil, paletizado, persona_contacto_origen, persona_contacto_destino, asunto, fecha_entrega, coste_estimado, bulto_independiente, clasificacion, medios_carga, medios_descarga) VALUES ('" & origen & "', '" & destino & "', '" & largo & "', '" & alto & "', '" & ancho & "', '" & peso & "', '" & dimensiones & "', '" & volumen & "', '" & EscaparSql(tipo_bulto) & "', '" & EscaparSql(apilable) & "', '" & EscaparSql(fragil) & "', '" & paletizado & "', '" & EscaparSql(_auth_id) & "', '" & EscaparSql(persona_contacto_origen) & "', '" & EscaparSql(persona_contacto_destino) & "', STR_TO_DATE('" & fecha_recogida.ToShortDateString & "', '%d/%m/%Y'), '" & costeestimado.ToString(Globalization.CultureInfo.InvariantCulture) & "', 'NO', '" & EscaparSql(clase) & "', '" & EscaparSql(medios_carga) & "', '" & EscaparSql(medios_descarga) & "')"
+                Dim query_incluir_bulto_porte_referencia As String = "INSERT INTO prts_bulto_espera (origen, destino, largo, alto, ancho, peso, dimensiones, volumen, tipo_bulto, apilable, fragil, paletizado, persona_contacto_origen, persona_contacto_destino, asunto, fecha_entrega, coste_estimado, bulto_independiente, clasificacion, medios_carga, medios_descarga) VALUES ('" & origen & "', '" & destino & "', '" & largo & "', '" & alto & "', '" & ancho & "', '" & peso & "', '" & dimensiones & "', '" & volumen & "', '" & EscaparSql(tipo_bulto) & "', '" & EscaparSql(apilable) & "', '" & EscaparSql(fragil) & "', '" & paletizado & "', '" & EscaparSql(_auth_id) & "', '" & EscaparSql(persona_contacto_destino) & "', '" & EscaparSql(id_asunto) & "', STR_TO_DATE('" & fecha_recogida.ToShortDateString & "', '%d/%m/%Y'), '" & costeestimado.ToString(Globalization.CultureInfo.InvariantCulture) & "', 'NO', '" & EscaparSql(clase) & "', '" & EscaparSql(medios_carga) & "', '" & EscaparSql(medios_descarga) & "')"
                 cnx.manipuladorDatos(query_incluir_bulto_porte_referencia)
 
             ElseIf mensaje = vbNo Then
                 MessageBox.Show("Este paquete será enviado como un bulto independiente", "Bulto en Espera")
 
-                Dim query_excluir_bulto_porte_referencia As String = "INSERT INTO prts_bulto_espera (origen, destino, largo, alto, ancho, peso, dimensiones, volumen, tipo_bulto, apilable, fragil, paletizado, persona_contacto_origen, persona_contacto_destino, asunto, fecha_entrega, coste_estimado, bulto_independiente, clasificacion, medios_carga, medios_descarga) VALUES ('" & origen & "', '" & destino & "', '" & largo & "', '" & alto & "', '" & ancho & "', '" & peso & "', '" & dimensiones & "', '" & volumen & "', '" & EscaparSql(tipo_bulto) & "', '" & EscaparSql(apilable) & "', '" & EscaparSql(fragil) & "', '" & paletizado & "', '" & EscaparSql(_auth_id) & "', '" & EscaparSql(persona_contacto_origen) & "', '" & EscaparSql(persona_contacto_destino) & "', STR_TO_DATE('" & fecha_recogida.ToShortDateString & "', '%d/%m/%Y'), '" & costeestimado.ToString(Globalization.CultureInfo.InvariantCulture) & "', 'SI', '" & EscaparSql(clase) & "', '" & EscaparSql(medios_carga) & "', '" & EscaparSql(medios_descarga) & "')"
+                Dim query_excluir_bulto_porte_referencia As String = "INSERT INTO prts_bulto_espera (origen, destino, largo, alto, ancho, peso, dimensiones, volumen, tipo_bulto, apilable, fragil, paletizado, persona_contacto_origen, persona_contacto_destino, asunto, fecha_entrega, coste_estimado, bulto_independiente, clasificacion, medios_carga, medios_descarga) VALUES ('" & origen & "', '" & destino & "', '" & largo & "', '" & alto & "', '" & ancho & "', '" & peso & "', '" & dimensiones & "', '" & volumen & "', '" & EscaparSql(tipo_bulto) & "', '" & EscaparSql(apilable) & "', '" & EscaparSql(fragil) & "', '" & paletizado & "', '" & EscaparSql(_auth_id) & "', '" & EscaparSql(persona_contacto_destino) & "', '" & EscaparSql(id_asunto) & "', STR_TO_DATE('" & fecha_recogida.ToShortDateString & "', '%d/%m/%Y'), '" & costeestimado.ToString(Globalization.CultureInfo.InvariantCulture) & "', 'SI', '" & EscaparSql(clase) & "', '" & EscaparSql(medios_carga) & "', '" & EscaparSql(medios_descarga) & "')"
                 cnx.manipuladorDatos(query_excluir_bulto_porte_referencia)
 
             Else
@@ -114,13 +114,13 @@ Partial Public Class Bultos
     ''' </summary>
     Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
         Dim day As DayOfWeek = DateTimePicker1.Value.DayOfWeek
-        Dim metro As Double = 7.16
+        Dim valor As Double = 7.16
         If day = DayOfWeek.Saturday Then
             TextBox81.Text = "Sábado"
-            TextBox63.Text = (FormatNumber(metro, 2))
-            TextBox62.Text = (FormatNumber(metro, 2))
-            TextBox61.Text = (FormatNumber(metro, 2))
-            TextBox59.Text = (FormatNumber(metro, 2))
+            TextBox63.Text = (FormatNumber(valor, 2))
+            TextBox62.Text = (FormatNumber(valor, 2))
+            TextBox61.Text = (FormatNumber(valor, 2))
+            TextBox59.Text = (FormatNumber(valor, 2))
         Else
             TextBox81.Text = ""
             TextBox63.Text = 0

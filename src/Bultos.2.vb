@@ -554,13 +554,13 @@ FROM
 
     Private Sub activar_añadir()
 
-        Dim RadioButton1 As RadioButton = (From r As RadioButton In GroupBoxBultosDatosRecogida.Controls.OfType(Of RadioButton)()
+        Dim CheckedRadioButtonTipoBulto As RadioButton = (From r As RadioButton In GroupBoxBultosDatosRecogida.Controls.OfType(Of RadioButton)()
                                                Where r.Checked).FirstOrDefault()
 
 
-        ' AndAlso binds looser than And, so RadioButton1.Text is read only after the whole And
-        ' chain, including the IsNot Nothing check, is True.
-        If TextBox4.Text <> "" And TextBox5.Text <> "" And TextBox6.Text <> "" And TextBox8.Text <> "" And RadioButton1 IsNot Nothing AndAlso RadioButton1.Text <> "" Then
+        ' AndAlso binds looser than And, so CheckedRadioButtonTipoBulto.Text is read only after the
+        ' whole And chain, including the IsNot Nothing check, is True.
+        If TextBox4.Text <> "" And TextBox5.Text <> "" And TextBox6.Text <> "" And TextBox8.Text <> "" And CheckedRadioButtonTipoBulto IsNot Nothing AndAlso CheckedRadioButtonTipoBulto.Text <> "" Then
             Button1.Enabled = True
         Else
             Button1.Enabled = False

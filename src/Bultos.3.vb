@@ -201,8 +201,8 @@ WHERE ze.provincia= '" & MySqlHelper.EscapeString(If(provincia, "")) & "' AND ze
             ' These are flat surcharges. From 40 kg up to but not including 60 kg, 9 goes on
             ' TextBox19 to TextBox16. From 60 to 80 kg, 15 goes on TextBox24 to TextBox21.
             ' TextBox20 and TextBox26 stay 0.
-            Dim basepre As Double = 9
-            Dim largo3000 As Double = 15
+            Dim suplemento40_60 As Double = 9
+            Dim suplemento60_80 As Double = 15
             ' Unlike preciobaseMRW, there is no 100 minimum here. Only the over-300 check uses
             ' this value, so the result is the same.
             Dim dimension As Integer = ((Int(Double.Parse(TextBox1.Text) / 500)) + 1) * 50
@@ -211,16 +211,16 @@ WHERE ze.provincia= '" & MySqlHelper.EscapeString(If(provincia, "")) & "' AND ze
             Else
                 If Val(TextBox8.Text) >= 40 And Val(TextBox8.Text) < 60 Then
                     TextBox20.Text = FormatNumber(0, 2)
-                    TextBox19.Text = FormatNumber(basepre, 2)
-                    TextBox18.Text = FormatNumber(basepre, 2)
-                    TextBox17.Text = FormatNumber(basepre, 2)
-                    TextBox16.Text = FormatNumber(basepre, 2)
+                    TextBox19.Text = FormatNumber(suplemento40_60, 2)
+                    TextBox18.Text = FormatNumber(suplemento40_60, 2)
+                    TextBox17.Text = FormatNumber(suplemento40_60, 2)
+                    TextBox16.Text = FormatNumber(suplemento40_60, 2)
                 ElseIf Val(TextBox8.Text) >= 60 And Val(TextBox8.Text) <= 80 Then
                     TextBox26.Text = FormatNumber(0, 2)
-                    TextBox24.Text = FormatNumber(largo3000, 2)
-                    TextBox23.Text = FormatNumber(largo3000, 2)
-                    TextBox22.Text = FormatNumber(largo3000, 2)
-                    TextBox21.Text = FormatNumber(largo3000, 2)
+                    TextBox24.Text = FormatNumber(suplemento60_80, 2)
+                    TextBox23.Text = FormatNumber(suplemento60_80, 2)
+                    TextBox22.Text = FormatNumber(suplemento60_80, 2)
+                    TextBox21.Text = FormatNumber(suplemento60_80, 2)
                 Else
                     TextBox20.Text = FormatNumber(0, 2)
                     TextBox19.Text = FormatNumber(0, 2)

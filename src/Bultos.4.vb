@@ -274,9 +274,9 @@ WHERE de.id_direccionDelegacion= " & ComboBox2.SelectedValue
             Dim agencia As String = "NACEX" 'convenio con nacex
             Dim tarifa As String = "SOLVIREL"
             Dim pesito As Integer
-            Dim adicional, precio_adcional As Decimal
-            precio_adcional = 0
-            adicional = 0
+            Dim precio, precio_adicional As Decimal
+            precio_adicional = 0
+            precio = 0
 
             ' The weight may carry decimals; Double.Parse throws on an empty entry. The error is
             ' reported and the passed box is left unchanged.
@@ -300,12 +300,12 @@ WHERE de.id_direccionDelegacion= " & ComboBox2.SelectedValue
 
             'consulta el precio correspondiente
             Dim consulta As String
-            ' The base price goes into adicional. If no row matches, it stays 0, and if several
+            ' The base price goes into precio. If no row matches, it stays 0, and if several
             ' rows match, the last one read is used.
             consulta = "SELECT precio FROM prts_preciario WHERE agencia= '" & MySqlHelper.EscapeString(agencia) & "' and tarifa='" & MySqlHelper.EscapeString(tarifa) & "' and servicio='" & MySqlHelper.EscapeString(servicio) & "' and  peso='" & pesofijo & "' and zona='" & MySqlHelper.EscapeString(zona_envio_nacex) & "'"
             lect = cnx.consulta(consulta)
             While lect.Read
-                adicional = lect("precio")
+                precio = lect("precio")
             End While
             lect.Close()
 
@@ -315,11 +315,11 @@ WHERE de.id_direccionDelegacion= " & ComboBox2.SelectedValue
             consulta_adicional = "SELECT precio FROM prts_preciario WHERE agencia= '" & MySqlHelper.EscapeString(agencia) & "' and tarifa='" & MySqlHelper.EscapeString(tarifa) & "' and servicio='" & MySqlHelper.EscapeString(servicio) & "' and adicional='adicional' and  peso=5 and zona='" & MySqlHelper.EscapeString(zona_envio_nacex) & "'"
             lect = cnx.consulta(consulta_adicional)
             While lect.Read
-                precio_adcional = lect("precio") * peso_adicional
+                precio_adicional = lect("precio") * peso_adicional
             End While
             lect.Close()
 
-            sender.Text = Val(adicional + precio_adcional)
+            sender.Text = Val(precio + precio_adicional)
             cnx.cerrarConexion()
 
         Catch ex As MySqlException

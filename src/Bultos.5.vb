@@ -80,8 +80,8 @@ Partial Public Class Bultos
                 cnx.abrirConexion()
             End If
             Dim servicioTNT As String = l.Text
-            Dim tarifaTNT As String = "TNT"
-            Dim clienteTNT As String = "SOLVIREL"
+            Dim agenciaTNT As String = "TNT"
+            Dim tarifaTNT As String = "SOLVIREL"
             Dim peso As Integer
             Dim preciobase As Decimal = 0
             Dim preciormd As Decimal = 0
@@ -120,8 +120,8 @@ Partial Public Class Bultos
             If l.Text = "19:00 E_Concert" Then
                 Dim sentenciabase1 As String = "SELECT precio FROM prts_preciario WHERE agencia= @agencia and tarifa= @tarifa and denominacion= 'DOMESTIC EXPRESS' and servicio='19:00' and adicional IS NULL and  peso=@peso and zona=@zona"
                 Dim cmdBase1 As New MySqlCommand(sentenciabase1, cnx.conexion)
-                cmdBase1.Parameters.AddWithValue("@agencia", tarifaTNT)
-                cmdBase1.Parameters.AddWithValue("@tarifa", clienteTNT)
+                cmdBase1.Parameters.AddWithValue("@agencia", agenciaTNT)
+                cmdBase1.Parameters.AddWithValue("@tarifa", tarifaTNT)
                 cmdBase1.Parameters.AddWithValue("@peso", CType(pesobaseTNT, String))
                 cmdBase1.Parameters.AddWithValue("@zona", If(zona_envio_tnt, ""))
                 ' Connector/NET allows one open reader per connection, so lect must be closed
@@ -135,8 +135,8 @@ Partial Public Class Bultos
                 lect.Close()
                 Dim sentenciasuper As String = "SELECT precio FROM prts_preciario WHERE agencia= @agencia and tarifa= @tarifa and denominacion= 'DOMESTIC EXPRESS' and servicio='19:00' and adicional= 'ADICIONAL' and  peso=50 and zona=@zona"
                 Dim cmdSuper As New MySqlCommand(sentenciasuper, cnx.conexion)
-                cmdSuper.Parameters.AddWithValue("@agencia", tarifaTNT)
-                cmdSuper.Parameters.AddWithValue("@tarifa", clienteTNT)
+                cmdSuper.Parameters.AddWithValue("@agencia", agenciaTNT)
+                cmdSuper.Parameters.AddWithValue("@tarifa", tarifaTNT)
                 cmdSuper.Parameters.AddWithValue("@zona", If(zona_envio_tnt, ""))
                 lect = cmdSuper.ExecuteReader()
                 While lect.Read()
@@ -150,8 +150,8 @@ Partial Public Class Bultos
             Else
                 Dim sentenciabase As String = "SELECT precio FROM prts_preciario WHERE agencia= @agencia and tarifa= @tarifa and denominacion<> 'DOMESTIC EXPRESS' and servicio=@servicio  and adicional IS NULL and  peso=@peso and zona=@zona"
                 Dim cmdBase As New MySqlCommand(sentenciabase, cnx.conexion)
-                cmdBase.Parameters.AddWithValue("@agencia", tarifaTNT)
-                cmdBase.Parameters.AddWithValue("@tarifa", clienteTNT)
+                cmdBase.Parameters.AddWithValue("@agencia", agenciaTNT)
+                cmdBase.Parameters.AddWithValue("@tarifa", tarifaTNT)
                 cmdBase.Parameters.AddWithValue("@servicio", If(servicioTNT, ""))
                 cmdBase.Parameters.AddWithValue("@peso", CType(numBaseTNT, String))
                 cmdBase.Parameters.AddWithValue("@zona", If(zona_envio_tnt, ""))
@@ -162,8 +162,8 @@ Partial Public Class Bultos
                 lect.Close()
                 Dim sentenciardm As String = "SELECT precio FROM prts_preciario WHERE  agencia= @agencia and tarifa= @tarifa and denominacion<> 'DOMESTIC EXPRESS' and servicio=@servicio and adicional= 'ADICIONAL' and  peso=10 and zona=@zona"
                 Dim cmdRdm As New MySqlCommand(sentenciardm, cnx.conexion)
-                cmdRdm.Parameters.AddWithValue("@agencia", tarifaTNT)
-                cmdRdm.Parameters.AddWithValue("@tarifa", clienteTNT)
+                cmdRdm.Parameters.AddWithValue("@agencia", agenciaTNT)
+                cmdRdm.Parameters.AddWithValue("@tarifa", tarifaTNT)
                 cmdRdm.Parameters.AddWithValue("@servicio", If(servicioTNT, ""))
                 cmdRdm.Parameters.AddWithValue("@zona", If(zona_envio_tnt, ""))
                 lect = cmdRdm.ExecuteReader()
@@ -228,10 +228,10 @@ Partial Public Class Bultos
             End If
 
             'averiguo el codigo de provincia de origen(cargar)
-            Dim sentmenciaprovi As String = "SELECT p.cod_prov FROM provincias AS p
+            Dim sentenciaprovi As String = "SELECT p.cod_prov FROM provincias AS p
 LEFT JOIN prts_direcciones_envio AS de ON de.provincia=p.provincia
 WHERE de.id_direccionDelegacion= @id"
-            Dim cmdProvi As New MySqlCommand(sentmenciaprovi, cnx.conexion)
+            Dim cmdProvi As New MySqlCommand(sentenciaprovi, cnx.conexion)
             cmdProvi.Parameters.AddWithValue("@id", ComboBox1.SelectedValue)
             lect = cmdProvi.ExecuteReader()
             While lect.Read()
@@ -241,10 +241,10 @@ WHERE de.id_direccionDelegacion= @id"
             End While
             lect.Close()
             'cargar provincia de destino
-            Dim sentmenciaprovre As String = "SELECT p.cod_prov FROM provincias AS p
+            Dim sentenciaprovre As String = "SELECT p.cod_prov FROM provincias AS p
 LEFT JOIN prts_direcciones_envio AS de ON de.provincia=p.provincia
 WHERE de.id_direccionDelegacion= @id"
-            Dim cmdProvre As New MySqlCommand(sentmenciaprovre, cnx.conexion)
+            Dim cmdProvre As New MySqlCommand(sentenciaprovre, cnx.conexion)
             cmdProvre.Parameters.AddWithValue("@id", ComboBox2.SelectedValue)
             lect = cmdProvre.ExecuteReader()
             While lect.Read()

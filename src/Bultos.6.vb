@@ -30,10 +30,10 @@ Partial Public Class Bultos
                 cnx.abrirConexion()
             End If
             Dim consulta_asuntos = "SELECT * from asuntos WHERE estado_asunto_libro <> 'Cerrado' AND estado_asunto_libro <> 'Terminado'"
-            Dim mostrar_origen As MySqlDataAdapter = New MySqlDataAdapter(consulta_asuntos, cnx.conexion)
+            Dim mostrar_asuntos As MySqlDataAdapter = New MySqlDataAdapter(consulta_asuntos, cnx.conexion)
             ' Fill adds rows to whatever tabla already holds, and only matters not 'Cerrado' and
             ' not 'Terminado' are loaded.
-            mostrar_origen.Fill(tabla)
+            mostrar_asuntos.Fill(tabla)
             Dim consulta_asunto_actual = "SELECT a.asunto FROM asuntos AS a
 LEFT JOIN prts_cabecera_portes as cp ON cp.id_asunto=a.id_asunto
 LEFT JOIN prts_ruta AS r ON r.id_porte_cabecera=cp.id_propio

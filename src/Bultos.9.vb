@@ -54,24 +54,24 @@ Partial Public Class Bultos
             If cnx.isOpen = False Then
                 cnx.abrirConexion()
             End If
-            Dim SELECT4 As String = "SELECT
+            Dim consultaestado As String = "SELECT
 	id_tipo_estado 
 FROM
 	prts_estados_porte 
 WHERE
 	id_propio = @id_propio AND fecha_fin IS NULL"
-            Dim a As String
-            Dim cmd As New MySqlCommand(SELECT4, cnx.conexion)
+            Dim estado As String
+            Dim cmd As New MySqlCommand(consultaestado, cnx.conexion)
             cmd.Parameters.AddWithValue("@id_propio", TextBox45.Text)
             lect = cmd.ExecuteReader()
             ' If several open state rows exist, the last one read wins. With none, the add action
             ' is left as it was.
             While lect.Read
-                a = lect("id_tipo_estado")
+                estado = lect("id_tipo_estado")
             End While
             lect.Close()
             ' This only ever enables adding; nothing here disables it again.
-            If a = 1 Then
+            If estado = 1 Then
                 activar_añadir()
             End If
             cnx.cerrarConexion()
@@ -88,21 +88,21 @@ WHERE
             If cnx.isOpen = False Then
                 cnx.abrirConexion()
             End If
-            Dim SELECT4 As String = "SELECT
+            Dim consultaestado As String = "SELECT
 	id_tipo_estado 
 FROM
 	prts_estados_porte 
 WHERE
 	id_propio = @id_propio AND fecha_fin IS NULL"
-            Dim a As String
-            Dim cmd As New MySqlCommand(SELECT4, cnx.conexion)
+            Dim estado As String
+            Dim cmd As New MySqlCommand(consultaestado, cnx.conexion)
             cmd.Parameters.AddWithValue("@id_propio", TextBox45.Text)
             lect = cmd.ExecuteReader()
             While lect.Read
-                a = lect("id_tipo_estado")
+                estado = lect("id_tipo_estado")
             End While
             lect.Close()
-            If a = 1 Then
+            If estado = 1 Then
                 activar_añadir()
             End If
             cnx.cerrarConexion()
@@ -119,21 +119,21 @@ WHERE
             If cnx.isOpen = False Then
                 cnx.abrirConexion()
             End If
-            Dim SELECT4 As String = "SELECT
+            Dim consultaestado As String = "SELECT
 	id_tipo_estado 
 FROM
 	prts_estados_porte 
 WHERE
 	id_propio = @id_propio AND fecha_fin IS NULL"
-            Dim a As String
-            Dim cmd As New MySqlCommand(SELECT4, cnx.conexion)
+            Dim estado As String
+            Dim cmd As New MySqlCommand(consultaestado, cnx.conexion)
             cmd.Parameters.AddWithValue("@id_propio", TextBox45.Text)
             lect = cmd.ExecuteReader()
             While lect.Read
-                a = lect("id_tipo_estado")
+                estado = lect("id_tipo_estado")
             End While
             lect.Close()
-            If a = 1 Then
+            If estado = 1 Then
                 activar_añadir()
             End If
             cnx.cerrarConexion()
@@ -148,21 +148,21 @@ WHERE
             If cnx.isOpen = False Then
                 cnx.abrirConexion()
             End If
-            Dim SELECT4 As String = "SELECT
+            Dim consultaestado As String = "SELECT
 	id_tipo_estado 
 FROM
 	prts_estados_porte 
 WHERE
 	id_propio = @id_propio AND fecha_fin IS NULL"
-            Dim a As String
-            Dim cmd As New MySqlCommand(SELECT4, cnx.conexion)
+            Dim estado As String
+            Dim cmd As New MySqlCommand(consultaestado, cnx.conexion)
             cmd.Parameters.AddWithValue("@id_propio", TextBox45.Text)
             lect = cmd.ExecuteReader()
             While lect.Read
-                a = lect("id_tipo_estado")
+                estado = lect("id_tipo_estado")
             End While
             lect.Close()
-            If a = 1 Then
+            If estado = 1 Then
                 activar_añadir()
             End If
             cnx.cerrarConexion()
@@ -355,18 +355,18 @@ WHERE
                 For Each texthorasmrw As Control In GroupBox3.Controls
                     If TypeOf texthorasmrw Is TextBox Then
                         ' The slot is found by matching box text against the minimum. If several
-                        ' boxes hold that value, the last one in control order sets xx.
+                        ' boxes hold that value, the last one in control order sets servicio.
                         If texthorasmrw.Text = coste_minimo Then
                             If texthorasmrw.Name = "TextBox41" Then
-                                xx = "08:30"
+                                servicio = "08:30"
                             ElseIf texthorasmrw.Name = "TextBox40" Then
-                                xx = "10:00"
+                                servicio = "10:00"
                             ElseIf texthorasmrw.Name = "TextBox39" Then
-                                xx = "12:00"
+                                servicio = "12:00"
                             ElseIf texthorasmrw.Name = "TextBox38" Then
-                                xx = "14:00"
+                                servicio = "14:00"
                             ElseIf texthorasmrw.Name = "TextBox37" Then
-                                xx = "19:00"
+                                servicio = "19:00"
                             End If
                         End If
                     End If
@@ -377,13 +377,13 @@ WHERE
                     If TypeOf textHoraseur Is TextBox Then
                         If textHoraseur.Text = coste_minimo2 Then
                             If textHoraseur.Name = "TextBox48" Then
-                                xx = "08:30"
+                                servicio = "08:30"
                             ElseIf textHoraseur.Name = "TextBox47" Then
-                                xx = "10:00"
+                                servicio = "10:00"
                             ElseIf textHoraseur.Name = "TextBox44" Then
-                                xx = "13:30"
+                                servicio = "13:30"
                             ElseIf textHoraseur.Name = "TextBox42" Then
-                                xx = "19:00"
+                                servicio = "19:00"
                             End If
                         End If
                     End If

@@ -3316,7 +3316,6 @@ Partial Public Class Bultos
     Private serviciob As String
     Private agencia As String
     Private servicio As String
-    Private xx As String
     Private tiponopaletizado As String
     ''' <summary>
     ''' These Public fields are plain fields with no setter, so any code holding the form can change
