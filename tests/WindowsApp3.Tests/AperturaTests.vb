@@ -1,6 +1,6 @@
 ''' <summary>
-''' Apertura de la ventana (trabajos 1, 2, 3), los campos que reaccionan al escribir o elegir
-''' (4, 19, 20) y las reglas de la carga: estado y transporte, BEE, clasificación, ruta.
+''' Apertura de la ventana, los campos que reaccionan al escribir o elegir y las reglas de la
+''' carga: estado y transporte, BEE, clasificación, ruta.
 ''' </summary>
 Public Class AperturaTests
 
@@ -13,10 +13,8 @@ Public Class AperturaTests
                  "disponibilidad", disponibilidad, "suplemento", suplemento, "aereo_maritimo", 0, "total", total)
     End Sub
 
-    ' ---------------------------------------------------------------- trabajos
-
     <Fact>
-    Public Sub Trabajo1_AbrirPorteAgencia()
+    Public Sub AbrirPorteAgencia()
         PorteCon("Agencia", 1, "1")
         Valor("UPDATE prts_cabecera_portes SET id_asunto = 2")
         Insertar("asuntos", "id_asunto", 4, "asunto", "Obra Acabada", "estado_asunto_libro", "Terminado")
@@ -53,7 +51,7 @@ Public Class AperturaTests
     ''' revisión 1, que no debe aparecer.
     ''' </summary>
     <Fact>
-    Public Sub Trabajo2_AbrirPorteCamionConCostes()
+    Public Sub AbrirPorteCamionConCostes()
         PorteCon("Camión", 1)
         Coste(0, 5, 300, 20, 0, 320)
         Coste(0, 6, 250, 0, 15, 265)
@@ -78,7 +76,7 @@ Public Class AperturaTests
     End Sub
 
     <Fact>
-    Public Sub Trabajo3_AbrirEspera()
+    Public Sub AbrirModoEspera()
         Maestros()
         Insertar("asuntos", "id_asunto", 4, "asunto", "Obra Acabada", "estado_asunto_libro", "Terminado")
         Insertar("asuntos", "id_asunto", 5, "asunto", "Obra Sin Estado", "estado_asunto_libro", Nothing)
@@ -95,7 +93,7 @@ Public Class AperturaTests
     End Sub
 
     <Fact>
-    Public Sub Trabajo4_Dimensiones()
+    Public Sub DimensionesYVolumen()
         PorteCon("Agencia", 1)
         EnVentana(
             Sub()
@@ -116,7 +114,7 @@ Public Class AperturaTests
     End Sub
 
     <Fact>
-    Public Sub Trabajo19_OpcionesPaquete()
+    Public Sub OpcionesDePaquete()
         PorteCon("Agencia", 1)
         EnVentana(
             Sub()
@@ -129,7 +127,7 @@ Public Class AperturaTests
     End Sub
 
     <Fact>
-    Public Sub Trabajo20_MediosDeCarga()
+    Public Sub MediosDeCargaSeCopian()
         Maestros()
         EnVentana(
             Sub()
@@ -138,8 +136,6 @@ Public Class AperturaTests
                 Assert.Equal("Carretilla", v.TextBox25.Text)
             End Sub)
     End Sub
-
-    ' ---------------------------------------------------------------- reglas
 
     ''' <summary>
     ''' Agencia habilita los botones solo en estado 1; Camión, Furgón y Portacontenedor en
@@ -155,7 +151,7 @@ Public Class AperturaTests
     <InlineData("Furgón", 5, False)>
     <InlineData("Portacontenedor", 4, True)>
     <InlineData("Portacontenedor", 5, False)>
-    Public Sub Regla_EstadoYTransporte(transporte As String, estado As Integer, botones As Boolean)
+    Public Sub BotonesSegunEstadoYTransporte(transporte As String, estado As Integer, botones As Boolean)
         PorteCon(transporte, estado)
         Insertar("prts_estados_porte", "id_propio", Porte, "revision", 0, "id_tipo_estado", If(botones, 5, 1),
                  "fecha_inicio", New DateTime(2026, 11, 1), "fecha_fin", New DateTime(2026, 11, 2), "cod_empleado", 7)
@@ -180,7 +176,7 @@ Public Class AperturaTests
     <Theory>
     <InlineData(Nothing, False)>
     <InlineData("0", True)>
-    Public Sub Regla_BEE(bee As String, marcado As Boolean)
+    Public Sub CasillaBEE(bee As String, marcado As Boolean)
         PorteCon("Camión", 1, bee)
         EnVentana(
             Sub()
@@ -198,7 +194,7 @@ Public Class AperturaTests
     <InlineData("Correspondencia", "RadioButtonCorrespondenciaAsuntoDatosGenerales")>
     <InlineData("Herramientas", "RadioButtonHerramientasAsuntoDatosGenerales")>
     <InlineData("materiales", "")>
-    Public Sub Regla_Clasificacion(clasificacion As String, opcion As String)
+    Public Sub ClasificacionMarcada(clasificacion As String, opcion As String)
         PorteCon("Agencia", 1)
         Valor("UPDATE prts_cabecera_portes SET clasificacion_envio = @p0", clasificacion)
         EnVentana(
@@ -215,7 +211,7 @@ Public Class AperturaTests
     ''' lista; la persona de contacto puede ser un contacto externo.
     ''' </summary>
     <Fact>
-    Public Sub Regla_RutaConPuntoYContactoExterno()
+    Public Sub RutaConPuntoYContactoExterno()
         PorteCon("Agencia", 1)
         Insertar("prts_direcciones_envio", "id_direccionDelegacion", 3, "id_delegacion", 1, "nombre_direccion", "Nave Lugo")
         Valor("DELETE FROM prts_elementos_ruta")
@@ -236,7 +232,7 @@ Public Class AperturaTests
     ''' En el modo de espera los lados vacíos cuentan 0: 1500 + vacío + 200.
     ''' </summary>
     <Fact>
-    Public Sub Regla_DimensionesConLadoVacio()
+    Public Sub DimensionesConLadoVacio()
         Maestros()
         EnVentana(
             Sub()

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Los bultos del porte: añadir (trabajo 9), repartir el coste por asunto (10), borrar (11), ver
-''' un bulto (12), costes de transportista (15), bultos rápidos (16) y la lista de espera (18).
+''' Los bultos del porte: añadir, repartir el coste por asunto, borrar, ver un bulto, costes de
+''' transportista, bultos rápidos y la lista de espera.
 ''' </summary>
 Public Class BultosTests
     Private Shared ReadOnly Inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture

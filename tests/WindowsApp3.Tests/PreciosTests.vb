@@ -1,5 +1,5 @@
 ''' <summary>
-''' Precios y comparación (trabajos 5, 6, 7, 8, 13 y el precio por km) sobre un preciario que
+''' Precios, recargos, comparación con la más barata y precio por km sobre un preciario que
 ''' escribe cada prueba. El porte va de Madrid (28) a Coruña (15): zonas MRW2, MODULO MEDIO, N2, T2.
 ''' </summary>
 Public Class PreciosTests

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Solicitar el porte con Button4 (trabajo 14) y los adjuntos de ButtonAñadir, ButtonQuitar y
-''' ButtonSubir (trabajo 17), contra la base, el servidor SFTP y el SMTP reales.
+''' Solicitar el porte con Button4 y los adjuntos de ButtonAñadir, ButtonQuitar y ButtonSubir,
+''' contra la base, el servidor SFTP y el SMTP reales.
 ''' </summary>
 Public Class SolicitudTests
     Private Const Buzon As String = "/var/mail/portes/new"
